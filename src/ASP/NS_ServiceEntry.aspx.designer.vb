@@ -15,46 +15,6 @@ Partial Public Class ns_serviceentry_aspx
     Private Shared __stringResource As Object
     Private Shared __fileDependencies As Object
 
-    '''<summary>
-    '''RptrMultiServiceListing control.
-    '''</summary>
-    Protected WithEvents RptrMultiServiceListing As Global.System.Web.UI.WebControls.Repeater
-
-    '''<summary>
-    '''DivMultiServiceListing control.
-    '''</summary>
-    Protected WithEvents DivMultiServiceListing As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''GoBack control.
-    '''</summary>
-    Protected WithEvents GoBack As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''viewList control.
-    '''</summary>
-    Protected WithEvents viewList As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''btSave control.
-    '''</summary>
-    Protected WithEvents btSave As Global.System.Web.UI.HtmlControls.HtmlInputButton
-
-    '''<summary>
-    '''MsgButton control.
-    '''</summary>
-    Protected WithEvents MsgButton As Global.System.Web.UI.WebControls.Button
-
-    '''<summary>
-    '''UpdatePanel1 control.
-    '''</summary>
-    Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
-
-    '''<summary>
-    '''ServiceEntry control.
-    '''</summary>
-    Protected WithEvents ServiceEntry As Global.System.Web.UI.HtmlControls.HtmlForm
-
     <System.Diagnostics.DebuggerNonUserCode()>
     Private Sub __BuildControl__control186(ByVal __ctrl As Control)
         Dim leftCellLabel As Label

@@ -8,51 +8,6 @@ Namespace ASP
 Partial Public Class ns_serviceentry_aspx
     Inherits Global.NS_ServiceEntry
 
-    '''<summary>
-    '''RptrMultiServiceTable control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents RptrMultiServiceTable As Global.System.Web.UI.WebControls.Repeater
-
-    '''<summary>
-    '''lblcopaybasedon control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents lblcopaybasedon As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''lblCreditLimt control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents lblCreditLimt As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''lblCreditLimtBal control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents lblCreditLimtBal As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
-    '''<summary>
-    '''copay control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents copay As Global.System.Web.UI.HtmlControls.HtmlGenericControl
-
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control140() As HtmlInputText
         Dim ctrl As New HtmlInputText()
