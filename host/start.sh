@@ -1,10 +1,17 @@
 #!/usr/bin/env bash
 # Starts the site: fastcgi-mono-server4 serving src/ on a unix socket, behind nginx on
-# 127.0.0.1:PORT. Usage: host/start.sh [PORT] (8080 when none is given). Build first (README).
-# Runs until stopped (Ctrl+C or a TERM signal), then stops both servers.
+# 127.0.0.1:PORT. Usage: host/start.sh [PORT] [--fresh] (8080 when no port is given). Build
+# first (README). Creates the database src/App_Data/ServiceEntry.db from the schema and the sample
+# data when it is missing, or anew with --fresh. Runs until stopped (Ctrl+C or a TERM signal),
+# then stops both servers.
 set -eu
 port=${1:-8080}
 top=$(cd "$(dirname "$0")/.." && pwd)
+db="$top/src/App_Data/ServiceEntry.db"
+if [ "${2:-}" = "--fresh" ]; then rm -f "$db"; fi
+if [ ! -f "$db" ]; then
+  cat "$top/src/App_Data/ServiceEntry.sql" "$top/src/App_Data/SampleData.sql" | sqlite3 "$db"
+fi
 run="$top/run/$port"
 rm -rf "$run" && mkdir -p "$run"
 export MONO_IOMAP=all

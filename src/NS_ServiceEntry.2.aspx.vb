@@ -1,5 +1,5 @@
-Imports Cylaza.Mediware.CAS.Domain
-Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Sysatro.CAS.Core
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
@@ -11,7 +11,7 @@ Imports System.String
 Imports System.Web.HttpContext
 Imports System.Net.WebRequestMethods
 Imports File = Microsoft.VisualBasic.FileIO.FileSystem
-Imports Cylaza.Mediware.CAS.Core.DTO
+Imports Cylaza.Sysatro.CAS.Core.DTO
 Imports System.Data.SqlClient
 Imports System.Data
 

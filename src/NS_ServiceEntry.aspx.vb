@@ -1,7 +1,7 @@
 Imports System.Data
 Imports System.Data.SqlClient
-Imports Cylaza.Mediware.CAS.Domain
-Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Sysatro.CAS.Core
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports System.Globalization

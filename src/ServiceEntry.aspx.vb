@@ -1,6 +1,6 @@
-Imports CylazaFx40.Sysatro.CAS.Core
-Imports CylazaFx40.Sysatro.CAS.Domain
-Imports CylazaFx40.Sysatro.CAS.SqlDataLayer
+Imports Cylaza.Sysatro.CAS.Core
+Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Sysatro.CAS.SqlDataLayer
 Imports System.Web.HttpContext
 Imports System.Web
 Imports System.Web.UI

@@ -1,5 +1,5 @@
-Imports Cylaza.Mediware.CAS.Domain
-Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Sysatro.CAS.Core
 Imports System.Globalization
 Imports System.Web
 Imports System.Web.UI

@@ -1,8 +1,8 @@
 #Region "Imports"
 Imports System.Web
 Imports System.Web.UI
-Imports Cylaza.Mediware.CAS.Core
-Imports Cylaza.Mediware.CAS.Domain
+Imports Cylaza.Sysatro.CAS.Core
+Imports Cylaza.Sysatro.CAS.Domain
 Imports System.Web.UI.WebControls
 #End Region
 

@@ -10,6 +10,7 @@ Public Class Site
     Implements IDisposable
 
     Private ReadOnly server As Process
+    Private ReadOnly database As String
     Public ReadOnly BaseUrl As String
 
     Public Sub New()
@@ -17,12 +18,13 @@ Public Class Site
         Do Until File.Exists(Path.Combine(top, "host", "start.sh"))
             top = Path.GetDirectoryName(top)
         Loop
+        database = Path.Combine(top, "src", "App_Data", "ServiceEntry.db")
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         Dim port As Integer = CType(listener.LocalEndpoint, IPEndPoint).Port
         listener.Stop()
         BaseUrl = "http://127.0.0.1:" & port & "/"
-        server = Process.Start(New ProcessStartInfo("bash", Path.Combine(top, "host", "start.sh") & " " & port) With {
+        server = Process.Start(New ProcessStartInfo("bash", Path.Combine(top, "host", "start.sh") & " " & port & " --fresh") With {
             .RedirectStandardOutput = True, .RedirectStandardError = True})
         Using client As New HttpClient()
             Dim deadline As Date = Date.Now.AddSeconds(90)
@@ -42,6 +44,18 @@ Public Class Site
         Return New HttpClient(New HttpClientHandler() With {.CookieContainer = New CookieContainer()}) With {
             .BaseAddress = New Uri(BaseUrl)}
     End Function
+
+    ''' <summary>A client signed in as the user through the sign-in stand-in.</summary>
+    Public Function SignedIn(userCode As String) As HttpClient
+        Dim client As HttpClient = NewClient()
+        client.PostAsync("SignIn.aspx", New FormUrlEncodedContent(New Dictionary(Of String, String) From {{"UserCode", userCode}})).Wait()
+        Return client
+    End Function
+
+    ''' <summary>Runs SQL on the site's database, for a test's own data.</summary>
+    Public Sub Sql(statement As String)
+        Process.Start(New ProcessStartInfo("sqlite3", {database, statement})).WaitForExit()
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         server.Kill(True)
