@@ -114,7 +114,7 @@ Namespace Cylaza.Sysatro.CAS.Domain
                         End If
                     Next
                     If crLimitPtNo <> "" AndAlso discount > 0 Then
-                        Dim balance As Object = Query(connection, "SELECT DB_BALANCE FROM DISCOUNT_BALANCE WHERE PT_NO = @p0", crLimitPtNo).Rows.Cast(Of DataRow).Select(Function(r) r(0)).FirstOrDefault()
+                        Dim balance As Object = Scalar(connection, "SELECT DB_BALANCE FROM DISCOUNT_BALANCE WHERE PT_NO = @p0", crLimitPtNo)
                         If balance Is Nothing OrElse CDbl(balance) < discount Then
                             Return "Discount exceeds the available discount balance"
                         End If

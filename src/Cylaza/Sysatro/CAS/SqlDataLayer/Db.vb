@@ -42,8 +42,12 @@ Namespace Cylaza.Sysatro.CAS.SqlDataLayer
 
         Public Function Scalar(sql As String, ParamArray values() As Object) As Object
             Using connection As SqliteConnection = Connect()
-                Return Command(connection, sql, values).ExecuteScalar()
+                Return Scalar(connection, sql, values)
             End Using
+        End Function
+
+        Public Function Scalar(connection As SqliteConnection, sql As String, ParamArray values() As Object) As Object
+            Return Command(connection, sql, values).ExecuteScalar()
         End Function
 
         Public Function Execute(connection As SqliteConnection, sql As String, ParamArray values() As Object) As Integer
