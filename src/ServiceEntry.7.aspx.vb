@@ -120,6 +120,25 @@ Partial Class NS_ServiceEntry
         End Try
     End Function
     <WebMethod()> _
+    Public Shared Function GetLookupList(listName As String, searchText As String) As List(Of Dictionary(Of String, String))
+        Dim lookupList As New List(Of Dictionary(Of String, String))
+        Try
+            Dim obj As New ServiceEntryBLL
+            Dim dt As DataTable = obj.GetLookupList(listName, searchText)
+            For Each row As DataRow In dt.Rows
+                Dim entry As New Dictionary(Of String, String)
+                For Each column As DataColumn In dt.Columns
+                    entry.Add(column.ColumnName, row(column).ToString())
+                Next
+                lookupList.Add(entry)
+            Next
+        Catch ex As Exception
+            Dim genFun As New GenFunction
+            genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+        Return lookupList
+    End Function
+    <WebMethod()> _
     Public Shared Function GetItemPackage(paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
         Dim rtn As String = ""
         Dim genFun As New GenFunction

@@ -38,4 +38,17 @@ Public Class PageMethodTests
         answer = CallMethod("GetItemPackage", "{""paramData"":{""pkCode"":""PK1"",""ipNo"":""IP1003"",""pdcode"":""P1"",""Qty"":""1"",""OldQty"":""0""}}")
         Assert.Equal("{""d"":{""pkapplicable"":""N"",""balanceQty"":"""",""rate"":"""",""pk"":""""}}", answer)
     End Sub
+
+    <Fact>
+    Public Sub LookupListAnswersEachPickersEntriesWithWhatTheyFillIn()
+        Assert.Equal("{""d"":[{""Code"":""P2"",""Name"":""Injection"",""RateEdit"":""Y"",""TaxCode"":""T5"",""TaxDesc"":""GST 5%"",""TaxPer"":""5"",""TaxSplit"":""50""}]}",
+            CallMethod("GetLookupList", "{""listName"":""PROCEDURE"",""searchText"":""inj""}"))
+        Assert.Equal("{""d"":[{""Code"":""D1"",""Name"":""Asha Rao""},{""Code"":""D2"",""Name"":""Vikram Menon""}]}",
+            CallMethod("GetLookupList", "{""listName"":""DOCTOR"",""searchText"":""""}"))
+        Assert.Equal("{""d"":[{""Code"":""E1"",""Name"":""Ventilator"",""Hourly"":""Y"",""MinHr"":""2"",""Rate"":""300""}]}",
+            CallMethod("GetLookupList", "{""listName"":""EQUIPMENT"",""searchText"":""vent""}"))
+        Assert.Contains("""Code"":""DA1""", CallMethod("GetLookupList", "{""listName"":""AUTHORITY"",""searchText"":""super""}"))
+        Assert.Contains("""Code"":""DC1""", CallMethod("GetLookupList", "{""listName"":""CATEGORY"",""searchText"":""staff""}"))
+        Assert.Equal("{""d"":[]}", CallMethod("GetLookupList", "{""listName"":""DOCTOR"",""searchText"":""nobody""}"))
+    End Sub
 End Class

@@ -37,6 +37,24 @@ Public Class PageTests
     End Sub
 
     <Fact>
+    Public Sub PageDefinesTheScriptsTheServerAndMarkupCallAndLoadsItsLibrariesFromTheSite()
+        Dim client As HttpClient = site.SignedIn("NURSE1")
+        Dim page As String = Html(client, Insured)
+        For Each name As String In {"ShowError", "UserMsgBox", "SetServiceNo", "DisplayTableByPageState", "optionServiceDdListEvent",
+                "DisplayNewEntryView", "SetDatePicker", "setEquipProDateTimePicker", "DateInitialize", "keyCodeEnterFocusNext",
+                "CoPayDisable", "ConfirmNonPresentOutletEditable", "EnableDisableNonPresentOutlet", "SetTotalAmtFrmServer",
+                "SetTotalCopayAmtFrmServer", "SetTotalTaxAmtFrmServer", "numDotOnly", "MultiServiceAutoAmtCalc", "CalculateDiscount",
+                "CalculateCopayDiscount", "Chkpk", "ChkInsured", "ChkPatInsured", "DisplayPreviousEntryView"}
+            Assert.Contains("function " & name & "(", page)
+        Next
+        Dim libraries As MatchCollection = Regex.Matches(page, "<script type=""text/javascript"" src=""\.\./(node_modules/[^""]+)""")
+        Assert.Equal("node_modules/jquery/dist/jquery.min.js", libraries(0).Groups(1).Value)
+        For Each library As Match In libraries
+            Assert.Equal(200, CInt(client.GetAsync(library.Groups(1).Value).Result.StatusCode))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub PageShowsTheInsuredPatientWithSavedEntries()
         Dim page As String = Html(site.SignedIn("NURSE1"), Insured)
         Assert.Equal("Ravi Kumar, Male/45Y", Text(page, "divLbl_PatientName"))

@@ -155,6 +155,32 @@ Namespace Cylaza.Sysatro.CAS.Domain
         End Function
 
         ''' <summary>
+        ''' The entries of a picker (PROCEDURE, DOCTOR, EQUIPMENT, AUTHORITY or CATEGORY) whose name
+        ''' holds the text, as Code and Name and what choosing one fills in beside them.
+        ''' </summary>
+        Public Function GetLookupList(listName As String, searchText As String) As DataTable
+            Dim sql As String
+            Select Case listName
+                Case "PROCEDURE"
+                    sql = "SELECT P.PD_CODE AS Code, P.PD_DESC AS Name, P.PD_RATEEDIT AS RateEdit, P.TXC_CODE AS TaxCode, " &
+                        "IFNULL(T.TXC_DESC, '') AS TaxDesc, IFNULL(T.TXC_PER, 0) AS TaxPer, IFNULL(T.TXC_SPLITPER, 0) AS TaxSplit " &
+                        "FROM PROCEDURES P LEFT JOIN TAX T ON T.TXC_CODE = P.TXC_CODE WHERE P.PD_DESC LIKE @p0 ORDER BY P.PD_DESC"
+                Case "DOCTOR"
+                    sql = "SELECT DO_CODE AS Code, DO_NAME AS Name FROM DOCTOR WHERE DO_NAME LIKE @p0 ORDER BY DO_NAME"
+                Case "EQUIPMENT"
+                    sql = "SELECT EQ_CODE AS Code, EQ_NAME AS Name, EQ_HOURLY AS Hourly, EQ_MINHR AS MinHr, EQ_RATE AS Rate " &
+                        "FROM EQUIPMENT WHERE EQ_NAME LIKE @p0 ORDER BY EQ_NAME"
+                Case "AUTHORITY"
+                    sql = "SELECT DA_CODE AS Code, DA_NAME AS Name FROM DISCOUNT_AUTHORITY WHERE DA_NAME LIKE @p0 ORDER BY DA_NAME"
+                Case "CATEGORY"
+                    sql = "SELECT DC_CODE AS Code, DC_NAME AS Name FROM DISCOUNT_CATEGORY WHERE DC_NAME LIKE @p0 ORDER BY DC_NAME"
+                Case Else
+                    Return New DataTable()
+            End Select
+            Return Query(sql, "%" & searchText & "%")
+        End Function
+
+        ''' <summary>
         ''' Whether the package covers qty of the procedure: "0" when the package lacks it, else
         ''' "Y" or "N", the quantity left (what the package holds less what the admission used,
         ''' the line's old quantity given back) and the package rate, joined by "-".
