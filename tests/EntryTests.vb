@@ -54,6 +54,7 @@ Public Class EntryTests
             form.PostBack("btSave")
             Assert.Equal({"Info: Data Saved"}, form.Messages())
             Assert.Equal({"120"}, form.Rows("RptrMultiServiceListing", "hdnServAmt"))
+            Assert.Equal({"Dressing: clsbody odd clsInsured: "}, form.ListedLines())
             Assert.Empty(form.Rows(Multi, "hidItemProcedureName"))
         Finally
             Remove("IP2001")
@@ -133,7 +134,7 @@ Public Class EntryTests
             AddLine(form, "txtUnit", "3", "txtAmount", "360.00", "hidFootItemSlno", form.Value(form.FieldName(Multi, "hidFootItemSlno")))
             form.PostBack("btSave")
             Assert.Equal({"Info: Data Saved"}, form.Messages())
-            Assert.Equal({"360", "70"}, form.Rows("RptrMultiServiceListing", "hdnServAmt"))
+            Assert.Equal({"360", "70", "200", "150"}, form.Rows("RptrMultiServiceListing", "hdnServAmt"))
             ' The saved equipment entry: until 16:00, 8 hours.
             form.SetField("HidServiceType", "0").ClickImage(form.FieldName("RptrEquipServiceListing", "imgEdit", 0))
             Assert.Equal({"6"}, form.Rows(Equipment, "hidItemQty"))

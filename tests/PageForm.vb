@@ -57,6 +57,12 @@ Public Class PageForm
             Select(Function(m) WebUtility.HtmlDecode(m.Groups(1).Value)).ToList()
     End Function
 
+    ''' <summary>Each line of the saved multi service entries as "procedure: the row's classes: its note".</summary>
+    Public Function ListedLines() As List(Of String)
+        Return Regex.Matches(Html, "<tr class='(clsbody[^']*)'>.*?<td class='' style=""white-space: normal;"">\s*([^<]*?)\s*</td>.*?<td class='' title='([^']*)'>",
+            RegexOptions.Singleline).Select(Function(m) m.Groups(2).Value & ": " & m.Groups(1).Value & ": " & m.Groups(3).Value).ToList()
+    End Function
+
     Public Function Value(name As String) As String
         Return If(fields.ContainsKey(name), fields(name), Nothing)
     End Function

@@ -62,10 +62,16 @@ Public Class PageTests
         Assert.Equal("B-12", Text(page, "divLbl_BedNo"))
         Assert.Equal("Scheme : Corporate Scheme", Text(page, "divLbl_SchemeName"))
         Assert.Equal("Insurance : Star Health", Text(page, "divLbl_InsuranceName"))
-        Assert.Equal("3", Text(page, "div_ServiceId"))
-        Assert.Equal("310.00", Text(page, "RptrMultiServiceListing_\w+_lblTotalAmt"))
-        Assert.Contains("Credit Limit: 10000.00  Balance: 9690.00", page)
+        Assert.Equal("4", Text(page, "div_ServiceId"))
+        Assert.Equal("660.00", Text(page, "RptrMultiServiceListing_\w+_lblTotalAmt"))
+        Assert.Contains("Credit Limit: 10000.00  Balance: 9540.00", page)
         Assert.Contains("id=""btSave""", page)
+    End Sub
+
+    <Fact>
+    Public Sub SavedLinesCarryTheClassesOfTheirKindAndTheRestaurantsNote()
+        Assert.Equal({"Dressing: clsbody odd clsInsured: ", "Injection: clsbody odd clsInsured: ", "Nebulization: clsbody odd clsNonInsured: ",
+            "Diet: clsbody odd clsInsured clsDiet: Service from restaurant"}, New PageForm(site.SignedIn("NURSE1"), Insured).ListedLines())
     End Sub
 
     <Fact>
@@ -91,7 +97,7 @@ Public Class PageTests
     Public Sub ServiceNumbersAdvanceWithinTheirFinancialYearOnly()
         site.Sql("INSERT INTO SERVICE_LINE (SVC_NO, SVC_FINYEAR, IP_NO, SVC_EQUIP, SVC_STATUS) VALUES ('40', '2025-26', 'IP9999', 'N', 'A')")
         Dim client As HttpClient = site.SignedIn("NURSE1")
-        Assert.Equal("3", Text(Html(client, "NS/ServiceEntry.aspx?IpNo=IP1003&Pt_No=PT5003"), "div_ServiceId"))
+        Assert.Equal("4", Text(Html(client, "NS/ServiceEntry.aspx?IpNo=IP1003&Pt_No=PT5003"), "div_ServiceId"))
         site.Sql("INSERT INTO SERVICE_LINE (SVC_NO, SVC_FINYEAR, IP_NO, SVC_EQUIP, SVC_STATUS) VALUES ('7', '2026-27', 'IP9999', 'N', 'A')")
         Assert.Equal("8", Text(Html(client, "NS/ServiceEntry.aspx?IpNo=IP1003&Pt_No=PT5003"), "div_ServiceId"))
         site.Sql("DELETE FROM SERVICE_LINE WHERE IP_NO = 'IP9999'")
@@ -103,10 +109,10 @@ Public Class PageTests
         Try
             site.Sql("UPDATE INSURANCE SET INS_CREDITLIMIT = 100, INS_CLBLOCK = 'Y'")
             Dim page As String = Html(client, Insured)
-            Assert.Contains("Credit limit of 100.00 exceeded by 210.00", page)
+            Assert.Contains("Credit limit of 100.00 exceeded by 360.00", page)
             site.Sql("UPDATE INSURANCE SET INS_CLBLOCK = 'N'")
             page = Html(client, Insured)
-            Assert.Contains("Credit limit of 100.00 will be exceeded by 210.00. Save anyway?", page)
+            Assert.Contains("Credit limit of 100.00 will be exceeded by 360.00. Save anyway?", page)
             Assert.Contains("id=""btSave""", page)
         Finally
             site.Sql("UPDATE INSURANCE SET INS_CREDITLIMIT = 10000, INS_CLBLOCK = 'N'")

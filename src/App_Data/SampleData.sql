@@ -11,7 +11,7 @@ INSERT INTO DOCTOR VALUES ('D1', 'Asha Rao'), ('D2', 'Vikram Menon');
 INSERT INTO ROOM_CATEGORY VALUES ('RC1', 'General Ward'), ('RC2', 'Private Room');
 INSERT INTO TAX VALUES ('T0', 'Nil', 0, 0), ('T5', 'GST 5%', 5, 50);
 INSERT INTO PROCEDURES VALUES ('P1', 'Dressing', 'N', 'T0'), ('P2', 'Injection', 'Y', 'T5'), ('P3', 'Nebulization', 'N', 'T0'),
-    ('P9', 'Ventilator use', 'N', 'T0');
+    ('P4', 'Diet', 'N', 'T0'), ('P9', 'Ventilator use', 'N', 'T0');
 INSERT INTO PROCEDURE_RATE VALUES ('P1', 'RC1', 'MH01', 150, 0), ('P2', 'RC1', 'MH01', 80, 10), ('P3', 'RC1', 'MH01', 200, 0),
     ('P1', 'RC2', 'MH01', 250, 0), ('P2', 'RC2', 'MH01', 120, 0), ('P9', 'RC1', 'MH01', 0, 0);
 INSERT INTO EQUIPMENT VALUES ('E1', 'Ventilator', 'Y', 2, 300), ('E2', 'Infusion Pump', 'N', 0, 500);
@@ -34,4 +34,13 @@ INSERT INTO SERVICE_LINE (SVC_NO, SVC_FINYEAR, IP_NO, SVD_DATE, SVC_EQUIP, PD_CO
     VALUES ('1', '2026-27', 'IP1001', '2026-12-11 10:00:00', 'N', 'P1', 'D1', 2, 120, 0, 0, 240, 10, 24, 'Y', '', 'A', 'T0', 0, 0,
         0, 0, 0, 'N', 'NS1', 'NURSE1', 'MH01', 'BD12', 'RC1', 'NS_SERVICEENTRY'),
     ('2', '2026-27', 'IP1001', '2026-12-13 11:00:00', 'N', 'P2', 'D1', 1, 70, 0, 0, 70, 20, 14, 'Y', '', 'A', 'T5', 5, 3.5,
-        0, 0, 2.5, 'N', 'NS2', 'NURSE1', 'MH01', 'BD12', 'RC1', 'NS_SERVICEENTRY');
+        0, 0, 2.5, 'N', 'NS2', 'NURSE1', 'MH01', 'BD12', 'RC1', 'NS_SERVICEENTRY'),
+    ('3', '2026-27', 'IP1001', '2026-12-14 09:00:00', 'N', 'P3', 'D1', 1, 200, 0, 0, 200, 0, 0, 'N', '', 'A', 'T0', 0, 0,
+        0, 0, 0, 'N', 'NS1', 'NURSE1', 'MH01', 'BD12', 'RC1', 'NS_SERVICEENTRY');
+-- A diet line billed from the restaurant, which gives it its serial number.
+INSERT INTO SERVICE_LINE (SVC_NO, SVC_FINYEAR, IP_NO, SVD_DATE, SVC_EQUIP, PD_CODE, DO_CODE, SVC_QTY, SVC_RATE, SVC_DISPER,
+    SVN_DISAMT, SVC_AMOUNT, SVC_COPAYPER, SVC_COPAYAMT, SVC_INSURED, PK_CODE, SVC_STATUS, SVC_TAXCODE, SVN_TAXPER, SVN_TOTTAX,
+    SVN_TOTTAXCH, SVN_TOTTAXCR, SVN_TAXSPLITPER, SVC_TAXONNET, SVC_RESTAURANTSERIALNO, OU_CODE, US_CODE, MH_CODE, BD_CODE, RC_CODE,
+    SVC_RECADDED)
+    VALUES ('3', '2026-27', 'IP1001', '2026-12-14 13:00:00', 'N', 'P4', 'D1', 1, 150, 0, 0, 150, 10, 15, 'Y', '', 'A', 'T0', 0, 0,
+        0, 0, 0, 'N', 'RS1042', 'NS1', 'NURSE1', 'MH01', 'BD12', 'RC1', 'RESTAURANT');
