@@ -676,6 +676,9 @@ Partial Class NS_ServiceEntry
                                 Exit Sub
                             Else
                                 drow("ServiceCancel") = "C"
+                                drow("Amount") = "0"
+                                drow("Copay") = "0"
+                                drow("TaxPerAmount") = "0"
                             End If
                         Else
                             drow("ServiceCancel") = "C"
@@ -707,9 +710,9 @@ Partial Class NS_ServiceEntry
                             deletpoint = dblAmt - Session("val")
 
                             Dim footerControl1 As Control = RptrMultiServiceTable.Controls.Item(RptrMultiServiceTable.Controls.Count - 1).Controls(0)
-                            CType(footerControl1.FindControl("txtTotalAmount"), HtmlInputText).Value = Format(Convert.ToInt32(deletpoint), "#.00")
-                            CType(footerControl1.FindControl("txtCopayTotalAmt"), HtmlInputText).Value = Format(dbcopay, "#.00")
-                            CType(footerControl1.FindControl("txtTaxTotalAmount"), HtmlInputText).Value = Format(dbtot_tax_amount, "#.00")
+                            CType(footerControl1.FindControl("txtTotalAmount"), HtmlInputText).Value = Format(Convert.ToInt32(deletpoint), "0.00")
+                            CType(footerControl1.FindControl("txtCopayTotalAmt"), HtmlInputText).Value = Format(dbcopay, "0.00")
+                            CType(footerControl1.FindControl("txtTaxTotalAmount"), HtmlInputText).Value = Format(dbtot_tax_amount, "0.00")
 
                         End With
 

@@ -82,17 +82,27 @@ Public Class EntryTests
         End Try
     End Sub
 
+    ''' <summary>The multi service footer's totals: amount, copay and tax.</summary>
+    Private Shared Function Totals(form As PageForm) As String()
+        Return {"txtTotalAmount", "txtCopayTotalAmt", "txtTaxTotalAmount"}.Select(Function(field) form.Value(form.FieldName(Multi, field))).ToArray()
+    End Function
+
     <Fact>
-    Public Sub LinesAreEditedAndDeletedBeforeTheSave()
-        Dim form As PageForm = AddLine(AddLine(Entry("IP1001")), "txtMultiprocedureList", "Injection", "hdnFooterMultiProcCode", "P2", "txtRate", "70.00", "txtAmount", "70.00")
+    Public Sub LinesAreEditedAndDeletedBeforeTheSaveAndTheTotalsFollow()
+        Dim form As PageForm = AddLine(AddLine(Entry("IP1001")), "txtMultiprocedureList", "Injection", "hdnFooterMultiProcCode", "P2", "txtRate", "70.00", "txtAmount", "70.00",
+            "txtCoPay", "7.00", "hidTaxCode", "T5", "hdnTaxVal", "GST 5%", "hdnTaxAmntVal", "5", "hidTaxSplitPer", "50", "hdntaxAmount", "3.50")
         Assert.Equal({"Dressing", "Injection"}, form.Rows(Multi, "hidItemProcedureName"))
         form.ClickImage(form.FieldName(Multi, "imgEdit", 0))
         Assert.Equal("Dressing", form.Value(form.FieldName(Multi, "txtMultiprocedureList")))
         AddLine(form, "txtUnit", "3", "txtAmount", "360.00", "hidFootItemSlno", form.Value(form.FieldName(Multi, "hidFootItemSlno")))
         Assert.Equal({"3", "1"}, form.Rows(Multi, "hidItemUnit"))
-        Assert.Equal("430.00", form.Value(form.FieldName(Multi, "txtTotalAmount")))
+        Assert.Equal({"430.00", "19.00", "3.50"}, Totals(form))
+        ' IP1001's station blocks verified bills: the deleted line, not verified, is cancelled and leaves the totals.
         form.ClickImage(form.FieldName(Multi, "ImageButton2", 1))
         Assert.Equal({"Dressing"}, form.Rows(Multi, "hidItemProcedureName"))
+        Assert.Equal({"360.00", "12.00", "0.00"}, Totals(form))
+        AddLine(form, "txtMultiprocedureList", "Nebulization", "hdnFooterMultiProcCode", "P3", "txtRate", "200.00", "txtAmount", "200.00", "txtCoPay", "20.00")
+        Assert.Equal({"560.00", "32.00", "0.00"}, Totals(form))
     End Sub
 
     <Fact>
@@ -110,6 +120,24 @@ Public Class EntryTests
             Assert.Equal(2, form.Rows("RptrEquipServiceListing", "hdnServcSlno").Count)
         Finally
             Remove("IP2002")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PackageLinesAreSavedAtThePackageRate()
+        Admission("IP2006", "IP1003")
+        Try
+            Dim form As PageForm = AddLine(Entry("IP2006"), "txtMultiprocedureList", "Nebulization", "hdnFooterMultiProcCode", "P3", "txtRate", "200.00",
+                "txtAmount", "200.00", "hdnInsured", "N", "txtCoPerc", "0", "txtCoPay", "0", "hdnPK", "PK1", "hdnPKRate", "100")
+            form.PostBack("btSave")
+            AddEquipment(form, "TxtProcedurelistEquip", "Nebulization", "hdnFooterProcCode", "P3", "hidfootInsured", "N", "hidfootPatInsured", "N",
+                "hdnPK", "PK1", "hdnPKRate", "100")
+            form.PostBack("btSave")
+            Assert.Equal({"Info: Data Saved"}, form.Messages())
+            Assert.Equal("N|1.0|100.0|100.0|PK1" & vbLf & "Y|6.0|100.0|600.0|PK1",
+                site.Sql("SELECT SVC_EQUIP, SVC_QTY, SVC_RATE, SVC_AMOUNT, PK_CODE FROM SERVICE_LINE WHERE IP_NO = 'IP2006' ORDER BY SVC_SLNO"))
+        Finally
+            Remove("IP2006")
         End Try
     End Sub
 

@@ -49,6 +49,8 @@ Public Class PageMethodTests
             CallMethod("GetLookupList", "{""listName"":""EQUIPMENT"",""searchText"":""vent""}"))
         Assert.Contains("""Code"":""DA1""", CallMethod("GetLookupList", "{""listName"":""AUTHORITY"",""searchText"":""super""}"))
         Assert.Contains("""Code"":""DC1""", CallMethod("GetLookupList", "{""listName"":""CATEGORY"",""searchText"":""staff""}"))
+        Assert.Equal("{""d"":[{""Code"":""T5"",""Name"":""GST 5%"",""TaxCode"":""T5"",""TaxDesc"":""GST 5%"",""TaxPer"":""5"",""TaxSplit"":""50""}]}",
+            CallMethod("GetLookupList", "{""listName"":""TAX"",""searchText"":""gst""}"))
         Assert.Equal("{""d"":[]}", CallMethod("GetLookupList", "{""listName"":""DOCTOR"",""searchText"":""nobody""}"))
     End Sub
 End Class

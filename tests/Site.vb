@@ -52,10 +52,13 @@ Public Class Site
         Return client
     End Function
 
-    ''' <summary>Runs SQL on the site's database, for a test's own data.</summary>
-    Public Sub Sql(statement As String)
-        Process.Start(New ProcessStartInfo("sqlite3", {database, statement})).WaitForExit()
-    End Sub
+    ''' <summary>Runs SQL on the site's database, for a test's own data, and answers what it prints.</summary>
+    Public Function Sql(statement As String) As String
+        Dim sqlite As Process = Process.Start(New ProcessStartInfo("sqlite3", {database, statement}) With {.RedirectStandardOutput = True})
+        Dim output As String = sqlite.StandardOutput.ReadToEnd()
+        sqlite.WaitForExit()
+        Return output.Trim()
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         server.Kill(True)

@@ -72,8 +72,9 @@ Namespace Cylaza.Sysatro.CAS.Domain
         ''' <summary>
         ''' Saves the lines in one transaction: a line whose ServiceSlno names a saved line updates it
         ''' ("C" in ServiceCancel cancels it), any other is inserted. With a credit-limit patient
-        ''' number the lines' discounts are drawn from that patient's discount balance. Answers
-        ''' "True", "False", or why nothing was saved.
+        ''' number the lines' discounts are drawn from that patient's discount balance. A line on the
+        ''' package (svc_package "Y") is charged the package rate. Answers "True", "False", or why
+        ''' nothing was saved.
         ''' </summary>
         Private Function SaveLines(lines As List(Of ServiceEntryDto), crLimitPtNo As String) As String
             Dim settings As New SettingsBLL()
@@ -81,7 +82,8 @@ Namespace Cylaza.Sysatro.CAS.Domain
                 Using transaction As SqliteTransaction = connection.BeginTransaction()
                     Dim discount As Double = 0
                     For Each line As ServiceEntryDto In lines
-                        Dim gross As Double = line.ServiceQty * line.ServiceRate
+                        Dim rate As Double = If(line.svc_package = "Y", Val(line.packageRate), line.ServiceRate)
+                        Dim gross As Double = line.ServiceQty * rate
                         Dim discountAmount As Double = If(line.Service_Equip = "Y", gross * line.ServiceDiscPersnt / 100, line.ServiceConcession)
                         Dim status As String = If(line.ServiceCancel = "C", "C", "A")
                         If status = "A" Then discount += discountAmount - Val(line.PreviousDiscAmount)
@@ -89,7 +91,7 @@ Namespace Cylaza.Sysatro.CAS.Domain
                             line.Service_Equip, line.ProcedureCode, line.DoctorCode, line.EquipCode,
                             If(line.Service_Equip = "Y", CObj(line.ProcedureUsedFromDate), Nothing),
                             If(line.Service_Equip = "Y", CObj(line.ProcedureUsedToDate), Nothing), line.ProcedureHour,
-                            line.ProcedureMinimumHour, line.ServiceQty, line.ServiceRate, line.ServiceDiscPersnt, discountAmount,
+                            line.ProcedureMinimumHour, line.ServiceQty, rate, line.ServiceDiscPersnt, discountAmount,
                             gross - discountAmount, line.IP_CoPayPercnt, line.IP_coPayamt, line.DA_Code, line.DC_Code,
                             If(line.IsInsured, "Y", "N"), line.svc_pkcode, status, line.svn_taxcode, line.svc_taxPer, line.svc_tot_tax,
                             Val(line.tot_taxch), Val(line.tot_taxcr), line.SVN_TAXSPLITPER, line.taxon_net, line.OU_Code, line.US_Code,
@@ -155,7 +157,7 @@ Namespace Cylaza.Sysatro.CAS.Domain
         End Function
 
         ''' <summary>
-        ''' The entries of a picker (PROCEDURE, DOCTOR, EQUIPMENT, AUTHORITY or CATEGORY) whose name
+        ''' The entries of a picker (PROCEDURE, DOCTOR, EQUIPMENT, AUTHORITY, CATEGORY or TAX) whose name
         ''' holds the text, as Code and Name and what choosing one fills in beside them.
         ''' </summary>
         Public Function GetLookupList(listName As String, searchText As String) As DataTable
@@ -174,6 +176,9 @@ Namespace Cylaza.Sysatro.CAS.Domain
                     sql = "SELECT DA_CODE AS Code, DA_NAME AS Name FROM DISCOUNT_AUTHORITY WHERE DA_NAME LIKE @p0 ORDER BY DA_NAME"
                 Case "CATEGORY"
                     sql = "SELECT DC_CODE AS Code, DC_NAME AS Name FROM DISCOUNT_CATEGORY WHERE DC_NAME LIKE @p0 ORDER BY DC_NAME"
+                Case "TAX"
+                    sql = "SELECT TXC_CODE AS Code, TXC_DESC AS Name, TXC_CODE AS TaxCode, TXC_DESC AS TaxDesc, TXC_PER AS TaxPer, " &
+                        "TXC_SPLITPER AS TaxSplit FROM TAX WHERE TXC_DESC LIKE @p0 ORDER BY TXC_DESC"
                 Case Else
                     Return New DataTable()
             End Select
