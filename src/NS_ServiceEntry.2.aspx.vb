@@ -287,6 +287,8 @@ Partial Class NS_ServiceEntry
                                         ammThree = oServiceDBO.svc_tot_tax + 0.01
                                     ElseIf strlength = 3 Then
                                         ammThree = oServiceDBO.svc_tot_tax + 0.001
+                                    Else
+                                        ammThree = Convert.ToDouble(oServiceDBO.svc_tot_tax)
                                     End If
                                 Else
                                     ammThree = Convert.ToDouble(oServiceDBO.svc_tot_tax)

@@ -160,7 +160,7 @@ Partial Class NS_ServiceEntry
                 If Not IsDBNull(dt.Rows(0)("InsurSlno")) Then
                     hdn_inscode.Value = dt.Rows(0)("InsurSlno").ToString()
                     insDto = InBLL1.GetInsurancesByInsSlNo(dt.Rows(0)("InsurSlno").ToString())
-                    If Not IsDBNull(insDto.InsuranceName) Then
+                    If Not IsNothing(insDto.InsuranceName) Then
                         divLbl_InsuranceName.InnerHtml = "  Insurance : " + HttpUtility.HtmlEncode(insDto.InsuranceName.ToString())
                     End If
                 End If

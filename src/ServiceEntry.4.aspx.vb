@@ -250,7 +250,7 @@ Partial Class NS_ServiceEntry
                         Exit Sub
                     End If
 
-                    If Convert.ToDouble(CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Value) > 100 Then
+                    If Val(CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Value) > 100 Then
                         objgen.RunScript(Me, "ShowError('Warning','Discount % should not exceed 100');")
                         CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Focus()
 
@@ -359,7 +359,7 @@ Partial Class NS_ServiceEntry
                         drow("Svc_Restaurantserialno") = ""
 
                         drow("Rate") = FormatNumber(CType(footerControl.FindControl("txtRate"), HtmlInputText).Value, Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
-                        drow("Discount") = FormatNumber(CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value, Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
+                        drow("Discount") = FormatNumber(Val(CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value), Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
                         drow("Concession") = FormatNumber(CType(footerControl.FindControl("txtConcession"), HtmlInputText).Value, Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
 
                         dbpercent_tax = Convert.ToDouble(CType(footerControl.FindControl("hdntaxAmount"), HtmlInputHidden).Value)
@@ -524,7 +524,7 @@ Partial Class NS_ServiceEntry
                                 CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value = CType(.Items(intItem).FindControl("hidItemDiscount"), HtmlInputHidden).Value
                                 CType(footerControl.FindControl("hdnFooterMultiDiscount"), HtmlInputHidden).Value = CType(.Items(intItem).FindControl("hidItemDiscount"), HtmlInputHidden).Value
 
-                                If CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value <> "" And CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value > 0 Then
+                                If CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value <> "" AndAlso CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value > 0 Then
                                     objgen.RunScript(Me, "$('#RptrMultiServiceTable_txtDiscountAuth').removeAttr('disabled', 'disabled');", True)
                                     If hdnAuthorMand.Value = "Y" Then
                                         objgen.RunScript(Me, "$('#RptrMultiServiceTable_txtDiscountAuth').addClass('Mandatory');", True)
@@ -691,7 +691,7 @@ Partial Class NS_ServiceEntry
                         .DataSource = dtFinal
 
                         .DataBind()
-                        Dim deletpoint As Integer = 0
+                        Dim deletpoint As Double = 0
                         With RptrMultiServiceTable
                             drow = dtFinal.Select("ItemSlno='" & e.CommandArgument.ToString & "'").FirstOrDefault
                             drow("ServiceCancel") = "C"
@@ -710,7 +710,7 @@ Partial Class NS_ServiceEntry
                             deletpoint = dblAmt - Session("val")
 
                             Dim footerControl1 As Control = RptrMultiServiceTable.Controls.Item(RptrMultiServiceTable.Controls.Count - 1).Controls(0)
-                            CType(footerControl1.FindControl("txtTotalAmount"), HtmlInputText).Value = Format(Convert.ToInt32(deletpoint), "0.00")
+                            CType(footerControl1.FindControl("txtTotalAmount"), HtmlInputText).Value = Format(deletpoint, "0.00")
                             CType(footerControl1.FindControl("txtCopayTotalAmt"), HtmlInputText).Value = Format(dbcopay, "0.00")
                             CType(footerControl1.FindControl("txtTaxTotalAmount"), HtmlInputText).Value = Format(dbtot_tax_amount, "0.00")
 

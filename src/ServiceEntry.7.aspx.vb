@@ -33,7 +33,7 @@ Partial Class NS_ServiceEntry
             genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
-    <WebMethod()> _
+    <WebMethod(EnableSession:=True)> _
     Public Shared Function GetSchemeRate(scCode As String, billType As String, rcCode As String, procCode As String) As String
         Try
             Dim rtn As String = ""
@@ -91,7 +91,7 @@ Partial Class NS_ServiceEntry
     End Function
 
 
-    <WebMethod()> _
+    <WebMethod(EnableSession:=True)> _
     Public Shared Function GetCoPayPercent(InPatNo As String, ScCode As String, ProCode As String, RCCode As String) As String
         Try
             Dim obj As New InPatientBLL
@@ -100,7 +100,7 @@ Partial Class NS_ServiceEntry
             Dim dtInPatBill As DataTable
             dtInPatBill = obj.InsuranceScheme(InPatNo, obj.getInPatientInsurNo(InPatNo, ScCode))
             If dtInPatBill.Rows.Count > 0 Then
-                result = dtInPatBill.Rows(0).Item("CoPayPrsnt")
+                result = dtInPatBill.Rows(0).Item("CoPayPrsnt").ToString()
             End If
             If result.Length <= 0 = True Or String.IsNullOrEmpty(result) Then
                 Dim dtInPatBillServ As New DataTable

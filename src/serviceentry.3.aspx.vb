@@ -391,7 +391,7 @@ Partial Class NS_ServiceEntry
                     CType(ctl.FindControl("hidfootInsured"), HtmlInputHidden).Value = ""
                     CType(ctl.FindControl("hdnPK"), HtmlInputHidden).Value = ""
                     CType(ctl.FindControl("hdnPKRate"), HtmlInputHidden).Value = ""
-                    CType(ctl.FindControl("hdnPrevQty"), HtmlInputHidden).Value = ""
+                    CType(ctl.FindControl("hdnFooterPrevQty"), HtmlInputHidden).Value = ""
                     CType(ctl.FindControl("hidfootCancel"), HtmlInputHidden).Value = "I"
                     ctl = Nothing
                 Case Else

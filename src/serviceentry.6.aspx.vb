@@ -308,7 +308,7 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                             If Not IsNothing(CType(gridTable(i).FindControl("hdnServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value) Then
                                 If CType(gridTable(i).FindControl("hdnServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value.Trim().Length > 0 Then
                                     SlNo = CType(gridTable(i).FindControl("hdnServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                                    PriorAmount = CType(pager.GetPreviousValue("PATSER", SlNo), Double)
+                                    PriorAmount = PriorAmount + CType(pager.GetPreviousValue("PATSER", SlNo), Double)
                                 End If
                             End If
                             cancel_status = CType(gridTable(i).FindControl("hdnServCancel"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
@@ -347,7 +347,7 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                         Next
                     End If
                     Mssg = pager.CreditLimit("I", Request.QueryString("IpNo"), hdn_inscode.Value, Session("HoCode").ToString().Trim(), TotalAmt, PriorAmount)
-                    If Not IsNothing(Mssg) And Mssg.Length > 0 Then
+                    If Not IsNothing(Mssg) AndAlso Mssg.Length > 0 Then
                         Dim splitval() As String
                         splitval = Mssg.Split(",")
                         If splitval.Length > 0 Then
@@ -412,6 +412,7 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
             gFun.RunScript(Me, "ShowError('Info','" & msg & "');", False)
         Catch ex As Exception
             hdnActionState.Value = ""
+            gFun.RunScript(Me, "ShowError('Error','Error While Save');", False)
             gFun.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub

@@ -47,13 +47,16 @@ Public Class EntryTests
     Public Sub MultiServiceLineIsAddedSavedAndListedWithItsAmount()
         Admission("IP2001", "IP1001")
         Try
-            Dim form As PageForm = AddLine(Entry("IP2001"))
+            ' GST on 120.05, as a hospital that keeps four decimals prices it.
+            Dim form As PageForm = AddLine(Entry("IP2001"), "txtRate", "120.05", "txtAmount", "120.05", "hidTaxCode", "T5", "hdnTaxVal", "GST 5%",
+                "hdnTaxAmntVal", "5", "hidTaxSplitPer", "50", "hdntaxAmount", "6.0025")
             Assert.Empty(form.Messages())
             Assert.Equal({"Dressing"}, form.Rows(Multi, "hidItemProcedureName"))
-            Assert.Equal("120.00", form.Value(form.FieldName(Multi, "txtTotalAmount")))
+            Assert.Equal("120.05", form.Value(form.FieldName(Multi, "txtTotalAmount")))
             form.PostBack("btSave")
             Assert.Equal({"Info: Data Saved"}, form.Messages())
-            Assert.Equal({"120"}, form.Rows("RptrMultiServiceListing", "hdnServAmt"))
+            Assert.Equal({"120.05"}, form.Rows("RptrMultiServiceListing", "hdnServAmt"))
+            Assert.Equal("6.0025", site.Sql("SELECT SVN_TOTTAX FROM SERVICE_LINE WHERE IP_NO = 'IP2001'"))
             Assert.Equal({"Dressing: clsbody odd clsInsured: "}, form.ListedLines())
             Assert.Empty(form.Rows(Multi, "hidItemProcedureName"))
         Finally
@@ -68,7 +71,11 @@ Public Class EntryTests
         Assert.Equal({"Warning: Invalid Unit Entry"}, AddLine(Entry("IP1001"), "txtUnit", "0").Messages())
         Assert.Equal({"Warning: Rate must be greater than zero"}, AddLine(Entry("IP1001"), "txtRate", "0").Messages())
         Assert.Equal({"Warning: Discount % should not exceed 100"}, AddLine(Entry("IP1001"), "txtDiscount", "150").Messages())
-        Dim form As PageForm = AddLine(AddLine(Entry("IP1001")))
+        ' A discount left blank is none.
+        Dim form As PageForm = AddLine(Entry("IP1001"), "txtDiscount", "")
+        Assert.Empty(form.Messages())
+        Assert.Equal({"0.00"}, form.Rows(Multi, "hidItemDiscount"))
+        form = AddLine(AddLine(Entry("IP1001")))
         Assert.Equal({"Warning: Procedure Already added"}, form.Messages())
         Assert.Equal({"Dressing"}, form.Rows(Multi, "hidItemProcedureName"))
         site.Sql("UPDATE DISCOUNT_SETTINGS SET AUTHORITY_MAND = 'Y'")
@@ -94,15 +101,15 @@ Public Class EntryTests
         Assert.Equal({"Dressing", "Injection"}, form.Rows(Multi, "hidItemProcedureName"))
         form.ClickImage(form.FieldName(Multi, "imgEdit", 0))
         Assert.Equal("Dressing", form.Value(form.FieldName(Multi, "txtMultiprocedureList")))
-        AddLine(form, "txtUnit", "3", "txtAmount", "360.00", "hidFootItemSlno", form.Value(form.FieldName(Multi, "hidFootItemSlno")))
+        AddLine(form, "txtUnit", "3", "txtConcession", "0.50", "txtAmount", "359.50", "hidFootItemSlno", form.Value(form.FieldName(Multi, "hidFootItemSlno")))
         Assert.Equal({"3", "1"}, form.Rows(Multi, "hidItemUnit"))
-        Assert.Equal({"430.00", "19.00", "3.50"}, Totals(form))
+        Assert.Equal({"429.50", "19.00", "3.50"}, Totals(form))
         ' IP1001's station blocks verified bills: the deleted line, not verified, is cancelled and leaves the totals.
         form.ClickImage(form.FieldName(Multi, "ImageButton2", 1))
         Assert.Equal({"Dressing"}, form.Rows(Multi, "hidItemProcedureName"))
-        Assert.Equal({"360.00", "12.00", "0.00"}, Totals(form))
+        Assert.Equal({"359.50", "12.00", "0.00"}, Totals(form))
         AddLine(form, "txtMultiprocedureList", "Nebulization", "hdnFooterMultiProcCode", "P3", "txtRate", "200.00", "txtAmount", "200.00", "txtCoPay", "20.00")
-        Assert.Equal({"560.00", "32.00", "0.00"}, Totals(form))
+        Assert.Equal({"559.50", "32.00", "0.00"}, Totals(form))
     End Sub
 
     <Fact>
@@ -166,6 +173,9 @@ Public Class EntryTests
             ' The saved equipment entry: until 16:00, 8 hours.
             form.SetField("HidServiceType", "0").ClickImage(form.FieldName("RptrEquipServiceListing", "imgEdit", 0))
             Assert.Equal({"6"}, form.Rows(Equipment, "hidItemQty"))
+            ' Clear leaves the footer for a new line.
+            form.ClickImage(form.FieldName(Equipment, "imgEdit", 0)).ClickImage(form.FieldName(Equipment, "ImageClrbtn"))
+            Assert.Equal("I", form.Value(form.FieldName(Equipment, "hidfootCancel")))
             form.ClickImage(form.FieldName(Equipment, "imgEdit", 0))
             AddEquipment(form, "TxtToDate", "14/12/2026 16:00", "TxtQty", "", "hidFootItemSlno", form.Value(form.FieldName(Equipment, "hidFootItemSlno")))
             Assert.Equal({"8"}, form.Rows(Equipment, "hidItemQty"))
@@ -234,6 +244,15 @@ Public Class EntryTests
             ' Yes: the message button, whose answer clicks Save again.
             form.Submit("MsgButton")
             Assert.Contains("$('#btSave').trigger('click');", form.Html)
+            form.PostBack("btSave")
+            Assert.Equal({"Info: Data Saved"}, form.Messages())
+            ' An equipment entry saved again counts what all its saved lines used, up to the limit.
+            site.Sql("UPDATE INSURANCE SET INS_CREDITLIMIT = 10000")
+            AddEquipment(AddEquipment(form), "TxtProcedurelistEquip", "Dressing", "hdnFooterProcCode", "P1", "hidfootHrly", "N",
+                "TxtFromDate", "13/12/2026 00:00", "TxtToDate", "14/12/2026 00:00").PostBack("btSave")
+            site.Sql("UPDATE INSURANCE SET INS_CREDITLIMIT = (SELECT SUM(SVC_AMOUNT) FROM SERVICE_LINE WHERE IP_NO = 'IP2005'), INS_CLBLOCK = 'Y'")
+            form.SetField("HidServiceType", "0").ClickImage(form.FieldName("RptrEquipServiceListing", "imgEdit", 0))
+            Assert.Equal({"6", "2"}, form.Rows(Equipment, "hidItemQty"))
             form.PostBack("btSave")
             Assert.Equal({"Info: Data Saved"}, form.Messages())
         Finally

@@ -29,6 +29,13 @@ Public Class PageMethodTests
     <Fact>
     Public Sub CopayPercentComesFromThePatientsInsurance()
         Assert.Equal("{""d"":""10""}", CallMethod("GetCoPayPercent", "{""InPatNo"":""IP1001"",""ScCode"":""SC1"",""ProCode"":""P1"",""RCCode"":""RC1""}"))
+        ' Without one of the patient's own, the scheme's copay of the service.
+        site.Sql("UPDATE INPATIENT SET IP_COPAYPER = NULL WHERE IP_NO = 'IP1001'")
+        Try
+            Assert.Equal("{""d"":""20""}", CallMethod("GetCoPayPercent", "{""InPatNo"":""IP1001"",""ScCode"":""SC1"",""ProCode"":""P2"",""RCCode"":""RC1""}"))
+        Finally
+            site.Sql("UPDATE INPATIENT SET IP_COPAYPER = 10 WHERE IP_NO = 'IP1001'")
+        End Try
     End Sub
 
     <Fact>
