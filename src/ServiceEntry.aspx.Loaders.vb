@@ -13,7 +13,7 @@ Partial Class NS_ServiceEntry
     Inherits System.Web.UI.Page
 
     Private Sub LoadInPatientInfo()
-        Dim roomTypeDesc_str As String
+        Dim sexDesc As String
         Try
             Dim objBLL As New InPatientBLL()
             Dim dt As New DataTable()
@@ -39,50 +39,50 @@ Partial Class NS_ServiceEntry
                 Dim gn As New GenFunction
                 divLbl_AdmitDate.InnerText = gn.GetDateString(dt.Rows(0)("AdmitDate"), "dd/MM/yyyy hh:mm:ss tt")
 
-                Dim roomTypeDesc As String = "<span>"
+                Dim sexAgeDesc As String = "<span>"
 
                 Select Case dt.Rows(0)("Sex")
                     Case "M"
-                        roomTypeDesc_str = "Male"
+                        sexDesc = "Male"
                     Case "F"
-                        roomTypeDesc_str = "Female"
+                        sexDesc = "Female"
                     Case "T"
-                        roomTypeDesc_str = "Transgender"
+                        sexDesc = "Transgender"
                     Case "O"
-                        roomTypeDesc_str = "Other"
+                        sexDesc = "Other"
                     Case Else
-                        roomTypeDesc_str = "Other"
+                        sexDesc = "Other"
                 End Select
-                roomTypeDesc = roomTypeDesc_str & "/"
+                sexAgeDesc = sexDesc & "/"
 
                 If Not IsDBNull(dt.Rows(0)("YearAge")) AndAlso dt.Rows(0)("YearAge") > 0 Then
-                    roomTypeDesc += dt.Rows(0)("YearAge").ToString() + "Y "
+                    sexAgeDesc += dt.Rows(0)("YearAge").ToString() + "Y "
                 End If
 
                 If Not IsDBNull(dt.Rows(0)("MonthAge")) AndAlso dt.Rows(0)("MonthAge") > 0 Then
-                    roomTypeDesc += dt.Rows(0)("MonthAge").ToString() + "M "
+                    sexAgeDesc += dt.Rows(0)("MonthAge").ToString() + "M "
                 End If
 
                 If Not IsDBNull(dt.Rows(0)("DayAge")) AndAlso dt.Rows(0)("DayAge") > 0 Then
-                    roomTypeDesc += dt.Rows(0)("DayAge").ToString() + "D"
+                    sexAgeDesc += dt.Rows(0)("DayAge").ToString() + "D"
                 End If
 
-                roomTypeDesc += "</span>"
+                sexAgeDesc += "</span>"
 
                 If Not IsDBNull(dt.Rows(0)("PatientName")) Then
-                    divLbl_PatientName.InnerHtml = HttpUtility.HtmlEncode(dt.Rows(0)("PatientName").ToString()) & ",    " & roomTypeDesc
+                    divLbl_PatientName.InnerHtml = HttpUtility.HtmlEncode(dt.Rows(0)("PatientName").ToString()) & ",    " & sexAgeDesc
                 Else
                     divLbl_PatientName.InnerHtml = ""
                 End If
 
-                divLbl_PatientName.InnerHtml = HttpUtility.HtmlEncode(dt.Rows(0)("PatientName").ToString()) & ",    " & roomTypeDesc
+                divLbl_PatientName.InnerHtml = HttpUtility.HtmlEncode(dt.Rows(0)("PatientName").ToString()) & ",    " & sexAgeDesc
                 divLbl_NursingStation.InnerText = dt.Rows(0)("NursingStation")
                 divLbl_RoomType.InnerText = dt.Rows(0)("RoomType")
                 hidTaxReq.Value = IIf(IsDBNull(dt.Rows(0)("IPC_TAXREQ")) = True, "", dt.Rows(0)("IPC_TAXREQ"))
                 hidIpcTaxReq.Value = IIf(IsDBNull(dt.Rows(0)("IPC_TAXREQ")) = True, "", dt.Rows(0)("IPC_TAXREQ"))
                 If Not IsDBNull(dt.Rows(0)("RMC_DESC")) Then
-                    Dim roomTypeDescWithPrice As String = dt.Rows(0)("RMC_DESC")
-                    Div_Room.InnerText = roomTypeDescWithPrice
+                    Dim roomDesc As String = dt.Rows(0)("RMC_DESC")
+                    Div_Room.InnerText = roomDesc
                 Else
                     Div_Room.InnerText = ""
                 End If
@@ -133,14 +133,12 @@ Partial Class NS_ServiceEntry
     End Sub
     Private Sub GetInsuranceScheme()
         Try
-            Dim dt_Insurance As DataTable
-            Dim objBLL As New InPatientVisitBLL()
             Dim inBLL As New InPatientBLL()
             Dim dt As New DataTable()
             Dim gn As New GenFunction()
             Dim chkinsu As Integer = 1
             Dim insDto As New InsuranceDto()
-            Dim InBLL1 As New InsuranceBLL
+            Dim insuranceBLL As New InsuranceBLL
             dt = inBLL.InsuranceScheme(Request.QueryString("IpNo").ToString(), "")
 
             If dt.Rows.Count <> 0 Then
@@ -159,7 +157,7 @@ Partial Class NS_ServiceEntry
 
                 If Not IsDBNull(dt.Rows(0)("InsurSlno")) Then
                     hdn_inscode.Value = dt.Rows(0)("InsurSlno").ToString()
-                    insDto = InBLL1.GetInsurancesByInsSlNo(dt.Rows(0)("InsurSlno").ToString())
+                    insDto = insuranceBLL.GetInsurancesByInsSlNo(dt.Rows(0)("InsurSlno").ToString())
                     If Not IsNothing(insDto.InsuranceName) Then
                         divLbl_InsuranceName.InnerHtml = "  Insurance : " + HttpUtility.HtmlEncode(insDto.InsuranceName.ToString())
                     End If
@@ -231,16 +229,16 @@ Partial Class NS_ServiceEntry
                 If HidCrLmtPntNo.Value <> "" Then
 
                     Dim InBLLMsg As New NSPatientSearchBLL
-                    Dim dtMsg As String = ""
+                    Dim discountBalance As String = ""
                     CreditLimtMsg.InnerHtml = ""
                     CreditLimtMsg.Visible = False
                     gn.RunScript(Me, "$('#CreditLimtMsg').html('');", False)
-                    dtMsg = InBLLMsg.GetAvailableDIscountBalance(HidCrLmtPntNo.Value)
-                    If dtMsg <> Nothing AndAlso dtMsg <> "0" Then
+                    discountBalance = InBLLMsg.GetAvailableDIscountBalance(HidCrLmtPntNo.Value)
+                    If discountBalance <> Nothing AndAlso discountBalance <> "0" Then
                         CreditLimtMsg.Visible = True
                         CreditLimtMsg.InnerHtml = ""
-                        CreditLimtMsg.InnerHtml = dtMsg
-                        gn.RunScript(Me, "$('#CreditLimtMsg').html('" + dtMsg + "');", False)
+                        CreditLimtMsg.InnerHtml = discountBalance
+                        gn.RunScript(Me, "$('#CreditLimtMsg').html('" + discountBalance + "');", False)
                     Else
                         CreditLimtMsg.InnerHtml = ""
                         CreditLimtMsg.Visible = False
@@ -261,22 +259,20 @@ Partial Class NS_ServiceEntry
 
         Dim gn As New GenFunction
 
-        Dim strSerialNo As String = ""
-        Dim strIssueId As String
+        Dim finYear As String = ""
+        Dim serviceId As String
 
         Try
             Dim objBLL As New ServiceEntryBLL()
-            Dim dt As New DataTable
             Dim objBllcon As New SettingsBLL()
 
-            strIssueId = ""
-            strSerialNo = objBllcon.GetFinancialYear(Date.Now.Date)
-            strIssueId = objBLL.GetServiceId(strSerialNo)
+            finYear = objBllcon.GetFinancialYear(Date.Now.Date)
+            serviceId = objBLL.GetServiceId(finYear)
 
 
-            div_ServiceId.InnerText = strIssueId
-            hdnSerialNo.Value = strIssueId
-            gn.RunScript(Me, "SetServiceNo('" + strIssueId + "');", False)
+            div_ServiceId.InnerText = serviceId
+            hdnSerialNo.Value = serviceId
+            gn.RunScript(Me, "SetServiceNo('" + serviceId + "');", False)
         Catch ex As Exception
             gn.AddToLogFile("Method : " + Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
@@ -287,10 +283,6 @@ Partial Class NS_ServiceEntry
         Try
             Dim equiptmentServiceTable As New DataTable
             Dim multiServiceTable As New DataTable
-            Dim RadioServiceTable As New DataTable
-            Dim pathalogyServiceTable As New DataTable
-            Dim objBLL As New ServiceEntryBLL()
-            Dim objDto As New ServiceEntryDto()
             equiptmentServiceTable.Columns.Add("Slno")
             equiptmentServiceTable.Columns.Add("ItemSlno")
             equiptmentServiceTable.Columns.Add("ServiceId")

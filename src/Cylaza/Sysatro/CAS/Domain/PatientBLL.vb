@@ -35,9 +35,6 @@ Namespace Cylaza.Sysatro.CAS.Domain
 
     End Class
 
-    Public Class InPatientVisitBLL
-    End Class
-
     Public Class InsuranceBLL
 
         Public Function GetInsurancesByInsSlNo(insSlno As String) As InsuranceDto
