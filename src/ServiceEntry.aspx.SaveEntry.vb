@@ -4,15 +4,10 @@ Imports System.Web.UI
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls
 Imports System.IO
-Imports System.Net.NetworkCredential
-Imports System.Security.Principal.WindowsIdentity
 Imports System
 Imports System.String
 Imports System.Web.HttpContext
-Imports System.Net.WebRequestMethods
-Imports File = Microsoft.VisualBasic.FileIO.FileSystem
 Imports Cylaza.Sysatro.CAS.Core.DTO
-Imports System.Data.SqlClient
 Imports System.Data
 
 Partial Class NS_ServiceEntry
@@ -22,9 +17,9 @@ Partial Class NS_ServiceEntry
         Try
             Dim dtEquipServiceList As New DataTable
             Dim dtMultiServiceList As New DataTable
-            Dim oSFDal As New ServiceEntryBLL()
+            Dim oServiceBLL As New ServiceEntryBLL()
             Dim oServiceDBO As New ServiceEntryDto
-            Dim totalSingleServicAmount As Double
+            Dim totalMultiServiceAmount As Double
             Dim totalEquipmentAmount As Double
 
             Dim totalMultiServiceTaxAmount As Double
@@ -33,14 +28,14 @@ Partial Class NS_ServiceEntry
             oServiceDBO.IP_No = Request.QueryString("IpNo").ToString
             oServiceDBO.OU_Code = Session("OutletCode")
             oServiceDBO.Service_Equip = "Y"
-            dtEquipServiceList = oSFDal.ListAllServiceEntry(oServiceDBO, Request("Order"), Request("SchemeNameDisplay"), Me.hdnScCode.Value)
+            dtEquipServiceList = oServiceBLL.ListAllServiceEntry(oServiceDBO, Request("Order"), Request("SchemeNameDisplay"), Me.hdnScCode.Value)
 
             oServiceDBO.Service_Equip = "N"
 
-            dtMultiServiceList = oSFDal.ListAllServiceEntry(oServiceDBO, Request("Order"), Request("SchemeNameDisplay"), Me.hdnScCode.Value)
+            dtMultiServiceList = oServiceBLL.ListAllServiceEntry(oServiceDBO, Request("Order"), Request("SchemeNameDisplay"), Me.hdnScCode.Value)
 
-            Dim ObjInpatblll As New InPatientBLL
-            dt_InPat = ObjInpatblll.GetInPatientInfo(Request.QueryString("IpNo").ToString())
+            Dim objInPatientBLL As New InPatientBLL
+            dt_InPat = objInPatientBLL.GetInPatientInfo(Request.QueryString("IpNo").ToString())
 
             If dt_InPat.Rows.Count > 0 Then
                 If Not IsDBNull(dt_InPat.Rows(0)("PTC_CRLIMITPTNO")) Then
@@ -66,20 +61,20 @@ Partial Class NS_ServiceEntry
 
             If dtMultiServiceList.Rows.Count > 0 Then
 
-                totalSingleServicAmount = Val(dtMultiServiceList.Compute("sum(ServAmt)", "") & "")
+                totalMultiServiceAmount = Val(dtMultiServiceList.Compute("sum(ServAmt)", "") & "")
                 totalMultiServiceTaxAmount = Val(dtMultiServiceList.Compute("sum(Tottax)", "") & "")
-                Dim OTextBox As System.Web.UI.Control = RptrMultiServiceListing.Controls(RptrMultiServiceListing.Controls.Count - 1).Controls(0)
-                Dim txtAmt As Label = DirectCast(OTextBox.FindControl("lblTotalAmt"), Label)
-                txtAmt.Text = FormatNumber(totalSingleServicAmount, CInt(decimalCount), , False, False)
-                Dim txttaxAmt As Label = DirectCast(OTextBox.FindControl("lblTotalTaxAmt"), Label)
-                txttaxAmt.Text = FormatNumber(totalMultiServiceTaxAmount, CInt(decimalCount), , False, False)
+                Dim footer As System.Web.UI.Control = RptrMultiServiceListing.Controls(RptrMultiServiceListing.Controls.Count - 1).Controls(0)
+                Dim lblAmt As Label = DirectCast(footer.FindControl("lblTotalAmt"), Label)
+                lblAmt.Text = FormatNumber(totalMultiServiceAmount, CInt(decimalCount), , False, False)
+                Dim lblTaxAmt As Label = DirectCast(footer.FindControl("lblTotalTaxAmt"), Label)
+                lblTaxAmt.Text = FormatNumber(totalMultiServiceTaxAmount, CInt(decimalCount), , False, False)
             End If
 
             If dtEquipServiceList.Rows.Count > 0 Then
                 totalEquipmentAmount = Val(dtEquipServiceList.Compute("sum(ServAmt)", "") & "")
-                Dim OTextBox As System.Web.UI.Control = RptrEquipServiceListing.Controls(RptrEquipServiceListing.Controls.Count - 1).Controls(0)
-                Dim txtAmt As Label = DirectCast(OTextBox.FindControl("lblTotalAmt"), Label)
-                txtAmt.Text = FormatNumber(totalEquipmentAmount, CInt(decimalCount), , False, False)
+                Dim footer As System.Web.UI.Control = RptrEquipServiceListing.Controls(RptrEquipServiceListing.Controls.Count - 1).Controls(0)
+                Dim lblAmt As Label = DirectCast(footer.FindControl("lblTotalAmt"), Label)
+                lblAmt.Text = FormatNumber(totalEquipmentAmount, CInt(decimalCount), , False, False)
             End If
 
         Catch ex As Exception
@@ -90,10 +85,9 @@ Partial Class NS_ServiceEntry
 
     Public Function SaveEntry() As String
         Try
-            Dim oSFDal As New ServiceEntryBLL()
-            Dim oSettingsBll As SettingsBLL
+            Dim oServiceBLL As New ServiceEntryBLL()
             Dim objGenfun As New GenFunction
-            Dim olstEquipDBO As New List(Of ServiceEntryDto)
+            Dim olstServiceDBO As New List(Of ServiceEntryDto)
             Dim strResult As String = ""
             Dim serviceId As String
             Dim totalEquipmentRate As Double = 0
@@ -147,7 +141,7 @@ Partial Class NS_ServiceEntry
                         End If
                         oEquipDBO.ServiceCancel = CType(.Items(ph).FindControl("hdnServCancel"), HtmlInputHidden).Value
 
-                        CType(oEquipDBO, DTO).MultiHospitalCode = Session("HoCode").ToString.Trim()
+                        oEquipDBO.MultiHospitalCode = Session("HoCode").ToString.Trim()
 
                         If Not CType(.Items(ph).FindControl("hidProPk"), HtmlInputHidden).Value = "" Then
                             oEquipDBO.svc_package = "Y"
@@ -161,22 +155,22 @@ Partial Class NS_ServiceEntry
 
 
                         If Not CType(.Items(ph).FindControl("hdnItemVerified"), HtmlInputHidden).Value = "Y" Then
-                            olstEquipDBO.Add(oEquipDBO)
+                            olstServiceDBO.Add(oEquipDBO)
                         End If
 
 
                     Next
 
                 End With
-                If olstEquipDBO.Count > 0 Then
+                If olstServiceDBO.Count > 0 Then
                     If Me.HidCrLmtPntNo.Value <> "" Then
                         If Me.CreditLimtMsg.InnerHtml <> "" Then
-                            strResult = oSFDal.InsertEquipServiceEntry(olstEquipDBO, Me.HidCrLmtPntNo.Value)
+                            strResult = oServiceBLL.InsertEquipServiceEntry(olstServiceDBO, Me.HidCrLmtPntNo.Value)
                         Else
-                            strResult = oSFDal.InsertEquipServiceEntry(olstEquipDBO, "")
+                            strResult = oServiceBLL.InsertEquipServiceEntry(olstServiceDBO, "")
                         End If
                     Else
-                        strResult = oSFDal.InsertEquipServiceEntry(olstEquipDBO, "")
+                        strResult = oServiceBLL.InsertEquipServiceEntry(olstServiceDBO, "")
                     End If
                 End If
                 If strResult = "True" Then
@@ -190,7 +184,7 @@ Partial Class NS_ServiceEntry
                 With RptrMultiServiceTable
                     Dim iPrevAmountTaxSplit As Double
                     Dim iAmtexpTaxSpl As Double
-                    Dim iExpTaxSplitPercentage As Double, ammThree As Double, iPrevTaxAmt As Double
+                    Dim iExpTaxSplitPercentage As Double, adjustedTax As Double, iPrevTaxAmt As Double
                     Dim splitCH As Double, splitDB As Double, splitExpDB As Double, splitExpCR As Double, splitCR As Double
                     For vI As Integer = 0 To RptrMultiServiceTable.Items.Count - 1
 
@@ -202,7 +196,7 @@ Partial Class NS_ServiceEntry
                         splitCR = 0
                         iPrevAmountTaxSplit = 0
                         iAmtexpTaxSpl = 0
-                        ammThree = 0
+                        adjustedTax = 0
                         splitExpDB = 0
                         Dim oServiceDBO As New ServiceEntryDto
 
@@ -256,10 +250,10 @@ Partial Class NS_ServiceEntry
                             oServiceDBO.IsInsured = True
                         End If
 
-                        CType(oServiceDBO, DTO).MultiHospitalCode = Session("HoCode").ToString.Trim()
+                        oServiceDBO.MultiHospitalCode = Session("HoCode").ToString.Trim()
 
                         If (oServiceDBO.ServiceCancel) = "A" And oServiceDBO.ServiceSlno <> "NIL" Then
-                            oServiceDBO.PreviousDiscAmount = CType(CDbl(Val(CType(.Items(vI).FindControl("hdnPrevAmount"), HtmlInputHidden).Value)), String)
+                            oServiceDBO.PreviousDiscAmount = CType(Val(CType(.Items(vI).FindControl("hdnPrevAmount"), HtmlInputHidden).Value), String)
                         End If
 
                         oServiceDBO.svn_taxcode = CType(.Items(vI).FindControl("hidTaxCode"), HtmlInputHidden).Value
@@ -284,25 +278,25 @@ Partial Class NS_ServiceEntry
 
                                 If Microsoft.VisualBasic.Len(fracValue) > 1 And Val(fracValue) Mod 2 <> 0 Then
                                     If strlength = 2 Then
-                                        ammThree = oServiceDBO.svc_tot_tax + 0.01
+                                        adjustedTax = oServiceDBO.svc_tot_tax + 0.01
                                     ElseIf strlength = 3 Then
-                                        ammThree = oServiceDBO.svc_tot_tax + 0.001
+                                        adjustedTax = oServiceDBO.svc_tot_tax + 0.001
                                     Else
-                                        ammThree = Convert.ToDouble(oServiceDBO.svc_tot_tax)
+                                        adjustedTax = oServiceDBO.svc_tot_tax
                                     End If
                                 Else
-                                    ammThree = Convert.ToDouble(oServiceDBO.svc_tot_tax)
+                                    adjustedTax = oServiceDBO.svc_tot_tax
                                 End If
-                                oServiceDBO.svc_tot_tax = ammThree
+                                oServiceDBO.svc_tot_tax = adjustedTax
                             Else
-                                ammThree = Val(oServiceDBO.svc_tot_tax)
+                                adjustedTax = Val(oServiceDBO.svc_tot_tax)
                             End If
 
                             iExpTaxSplitPercentage = Convert.ToDouble(CType(.Items(vI).FindControl("hidTaxSplitPer"), HtmlInputHidden).Value)
 
-                            iPrevAmountTaxSplit = Math.Round((ammThree * iExpTaxSplitPercentage) / 100, CInt(decimalCount))
+                            iPrevAmountTaxSplit = Math.Round((adjustedTax * iExpTaxSplitPercentage) / 100, CInt(decimalCount))
 
-                            iAmtexpTaxSpl = ammThree - iPrevAmountTaxSplit
+                            iAmtexpTaxSpl = adjustedTax - iPrevAmountTaxSplit
 
                             iPrevTaxAmt = Convert.ToDouble(oServiceDBO.tot_taxch)
                             splitExpDB = Convert.ToDouble(oServiceDBO.tot_taxcr)
@@ -319,7 +313,7 @@ Partial Class NS_ServiceEntry
 
                             oServiceDBO.SVN_TAXSPLIT2 = FormatNumber(iAmtexpTaxSpl, CInt(decimalCount), , , )
 
-                            oServiceDBO.SVN_TAXSPLITPER = iExpTaxSplitPercentage * CType(oServiceDBO.svc_taxPer, Double) / 100
+                            oServiceDBO.SVN_TAXSPLITPER = iExpTaxSplitPercentage * oServiceDBO.svc_taxPer / 100
 
                             oServiceDBO.SVN_TAXSPLIT1CH = CType(splitCH, String)
 
@@ -341,20 +335,20 @@ Partial Class NS_ServiceEntry
                             oServiceDBO.packageRate = ""
                         End If
                         If Not CType(.Items(vI).FindControl("hidItemvalidated"), HtmlInputHidden).Value = "Y" Then
-                            olstEquipDBO.Add(oServiceDBO)
+                            olstServiceDBO.Add(oServiceDBO)
                         End If
 
                     Next
                 End With
-                If olstEquipDBO.Count > 0 Then
+                If olstServiceDBO.Count > 0 Then
                     If Me.HidCrLmtPntNo.Value <> "" Then
                         If Me.CreditLimtMsg.InnerHtml <> "" Then
-                            strResult = oSFDal.InsertMultiServiceEntry(olstEquipDBO, Me.HidCrLmtPntNo.Value)
+                            strResult = oServiceBLL.InsertMultiServiceEntry(olstServiceDBO, Me.HidCrLmtPntNo.Value)
                         Else
-                            strResult = oSFDal.InsertMultiServiceEntry(olstEquipDBO, "")
+                            strResult = oServiceBLL.InsertMultiServiceEntry(olstServiceDBO, "")
                         End If
                     Else
-                        strResult = oSFDal.InsertMultiServiceEntry(olstEquipDBO, "")
+                        strResult = oServiceBLL.InsertMultiServiceEntry(olstServiceDBO, "")
                     End If
                 End If
 
@@ -369,10 +363,9 @@ Partial Class NS_ServiceEntry
                     sResValue = "" & strResult & ""
                 End If
             Else
-                Dim oFeeEntryBLL As New ServiceEntryBLL
-                Dim oSupplementaryBLL As New SettingsBLL
+                Dim oSettingsBLL As New SettingsBLL
 
-                serviceId = oFeeEntryBLL.GetServiceId(oSupplementaryBLL.GetFinancialYear(Date.Now.Date))
+                serviceId = oServiceBLL.GetServiceId(oSettingsBLL.GetFinancialYear(Date.Now.Date))
                 objGenfun.RunScript(Me, "SetServiceNo('" & serviceId & "');", False)
                 objGenfun.RunScript(Me, "DisplayTableByPageState();", False)
                 sResValue = strResult
