@@ -17,7 +17,7 @@ Partial Class NS_ServiceEntry
         Dim dbcus_tax_amount As Double = 0
         Dim dbtot_tax_amount As Double = 0
         Dim dbcopay As Double = 0
-        Dim dbpercent_tax As Double = 0
+        Dim dbline_tax_amount As Double = 0
         Dim dbcopay_percent As Double = 0
         Dim dblAmt As Double = 0
         Dim introw As Integer = 0
@@ -27,7 +27,7 @@ Partial Class NS_ServiceEntry
 
             dblAmt = 0
             dbtotal = 0
-            dbpercent_tax = 0
+            dbline_tax_amount = 0
             dbcopay = 0
             dbpat_tax_amount = 0
             dbcus_tax_amount = 0
@@ -37,8 +37,7 @@ Partial Class NS_ServiceEntry
             dbSlno = 0
             Dim objgen As GenFunction = New GenFunction
             Dim objIP As Cylaza.Sysatro.CAS.Domain.IPConsultBLL = New Cylaza.Sysatro.CAS.Domain.IPConsultBLL
-            Dim iDt As DataTable = New DataTable
-            Dim constant As Double = 2
+            Dim dtAdmission As DataTable = New DataTable
 
 
             dtFinal.Columns.Add("Slno")
@@ -95,8 +94,8 @@ Partial Class NS_ServiceEntry
                         CType(footerValidated.FindControl("txtMultiprocedureList"), HtmlInputText).Focus()
 
                         If Not CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Value.Trim = "" Then ' check whether the discount amount is 0 or not
-                            Dim DisAmt As Double = CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Value.Trim
-                            If DisAmt > 0 Then
+                            Dim DisPer As Double = CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Value.Trim
+                            If DisPer > 0 Then
                                 objgen.RunScript(Me, "$('#RptrMultiServiceTable_txtDiscountAuth').removeAttr('disabled', 'disabled');", True)
                                 If hdnAuthorMand.Value = "Y" Then
                                     objgen.RunScript(Me, "$('#RptrMultiServiceTable_txtDiscountAuth').addClass('Mandatory');", True)
@@ -123,8 +122,8 @@ Partial Class NS_ServiceEntry
                         CType(footerValidated.FindControl("txtDocName2"), HtmlInputText).Focus()
 
                         If Not CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Value.Trim = "" Then
-                            Dim DisAmt As Double = CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Value.Trim
-                            If DisAmt > 0 Then
+                            Dim DisPer As Double = CType(footerValidated.FindControl("txtDiscount"), HtmlInputText).Value.Trim
+                            If DisPer > 0 Then
                                 objgen.RunScript(Me, "$('#RptrMultiServiceTable_txtDiscountAuth').removeAttr('disabled', 'disabled');", True)
                                 If hdnAuthorMand.Value = "Y" Then
                                     objgen.RunScript(Me, "$('#RptrMultiServiceTable_txtDiscountAuth').addClass('Mandatory');", True)
@@ -328,8 +327,8 @@ Partial Class NS_ServiceEntry
                             Else
                                 objgen.RunScript(Me, "ShowError('Warning','Procedure Already added');")
                                 If Not CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value.Trim = "" Then
-                                    Dim DisAmt As Double = CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value.Trim
-                                    If DisAmt > 0 Then
+                                    Dim DisPer As Double = CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value.Trim
+                                    If DisPer > 0 Then
                                         objgen.RunScript(Me, "$('#RptrMultiServiceTable_txtDiscountAuth').removeAttr('disabled', 'disabled');", True)
                                         If hdnAuthorMand.Value = "Y" Then
                                             objgen.RunScript(Me, "$('#RptrMultiServiceTable_txtDiscountAuth').addClass('Mandatory');", True)
@@ -362,31 +361,27 @@ Partial Class NS_ServiceEntry
                         drow("Discount") = FormatNumber(Val(CType(footerControl.FindControl("txtDiscount"), HtmlInputText).Value), Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
                         drow("Concession") = FormatNumber(CType(footerControl.FindControl("txtConcession"), HtmlInputText).Value, Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
 
-                        dbpercent_tax = Convert.ToDouble(CType(footerControl.FindControl("hdntaxAmount"), HtmlInputHidden).Value)
+                        dbline_tax_amount = Convert.ToDouble(CType(footerControl.FindControl("hdntaxAmount"), HtmlInputHidden).Value)
 
                         If hidMhcGst.Value = "Y" Then
 
-                            Dim Inst As Integer = InStr(dbpercent_tax, ".")
-                            Dim Count As Integer = dbpercent_tax.ToString.Length - dbpercent_tax.ToString.IndexOf(".") - 1
+                            Dim Inst As Integer = InStr(dbline_tax_amount, ".")
+                            Dim Count As Integer = dbline_tax_amount.ToString.Length - dbline_tax_amount.ToString.IndexOf(".") - 1
 
                             If Inst > 0 Then
 
-                                Dim strdivvalue As String = Mid(dbpercent_tax, Inst + 1)
-                                Dim intVal As Integer = Len(strdivvalue)
-                                Dim dblperVal As Double = Val(strdivvalue) Mod 2 ' condition added for restaurant issue
+                                Dim strdivvalue As String = Mid(dbline_tax_amount, Inst + 1)
                                 If (Len(strdivvalue) > 1) And Val(strdivvalue) Mod 2 <> 0 Then
 
 
                                     If Count = 2 Then
-                                        dbpercent_tax = dbpercent_tax + 0.01
+                                        dbline_tax_amount = dbline_tax_amount + 0.01
                                     ElseIf Count = 3 Then
-                                        dbpercent_tax = dbpercent_tax + 0.001
+                                        dbline_tax_amount = dbline_tax_amount + 0.001
                                     Else
-                                        dbpercent_tax = dbpercent_tax + 0.1
+                                        dbline_tax_amount = dbline_tax_amount + 0.1
                                     End If
 
-                                Else
-                                    dbpercent_tax = dbpercent_tax
                                 End If
 
                             End If
@@ -398,15 +393,15 @@ Partial Class NS_ServiceEntry
                         Dim str_insured As String = CType(footerControl.FindControl("hdnInsured"), HtmlInputHidden).Value
 
                         If str_insured = "Y" Then
-                            dbtotal = (dbpercent_tax * dbcopay_percent) / 100
+                            dbtotal = (dbline_tax_amount * dbcopay_percent) / 100
                             dbpat_tax_amount = Convert.ToDouble(System.Math.Round(Convert.ToDecimal(dbtotal), Convert.ToInt32(decimalCount)))
                         Else
 
-                            dbpat_tax_amount = dbpercent_tax
+                            dbpat_tax_amount = dbline_tax_amount
                         End If
 
 
-                        dbcus_tax_amount = dbpercent_tax - dbpat_tax_amount
+                        dbcus_tax_amount = dbline_tax_amount - dbpat_tax_amount
                         drow("Amount") = FormatNumber(CType(footerControl.FindControl("txtAmount"), HtmlInputText).Value, Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
                         drow("Copay") = FormatNumber(CType(footerControl.FindControl("txtCoPay"), HtmlInputText).Value, Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
                         drow("Co%") = FormatNumber(CType(footerControl.FindControl("txtCoPerc"), HtmlInputText).Value, Convert.ToInt32(decimalCount), TriState.UseDefault, TriState.UseDefault, TriState.False)
@@ -472,16 +467,16 @@ Partial Class NS_ServiceEntry
                         For intItem As Integer = 0 To (RptrMultiServiceTable.Items.Count - 1)
                             If e.CommandArgument = CType(.Items(intItem).FindControl("hidItemSlno"), HtmlInputHidden).Value Then
 
-                                Dim objpat As New NurseStationDto()
-                                Dim objBpat As New NurseStationBLL
-                                objpat = objBpat.GetNurseParam(Session("OutletCode"))
-                                If objpat.BlockBillAfterverify = True Then
+                                Dim objNurseParam As New NurseStationDto()
+                                Dim objNurseStationBLL As New NurseStationBLL
+                                objNurseParam = objNurseStationBLL.GetNurseParam(Session("OutletCode"))
+                                If objNurseParam.BlockBillAfterverify = True Then
                                     If CType(RptrMultiServiceTable.Items(intItem).FindControl("hidItemvalidated"), HtmlInputHidden).Value = "Y" Then
-                                        Dim admitDt As Date
-                                        iDt = objIP.Get_IPAdmissDetails(Request("IPNo").ToString)
-                                        If IsDBNull(iDt.Rows(0)("IPD_VERIFIEDUPTO")) = False Then
-                                            admitDt = CDate(iDt.Rows(0)("IPD_VERIFIEDUPTO"))
-                                            ShowMessage("Cannot edit the entry. Bill verification done upto " + admitDt.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture) + "", True)
+                                        Dim verifiedUpTo As Date
+                                        dtAdmission = objIP.Get_IPAdmissDetails(Request("IPNo").ToString)
+                                        If IsDBNull(dtAdmission.Rows(0)("IPD_VERIFIEDUPTO")) = False Then
+                                            verifiedUpTo = CDate(dtAdmission.Rows(0)("IPD_VERIFIEDUPTO"))
+                                            ShowMessage("Cannot edit the entry. Bill verification done upto " + verifiedUpTo.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture) + "", True)
                                         End If
                                         Exit Sub
                                     End If
@@ -662,16 +657,16 @@ Partial Class NS_ServiceEntry
 
                         drow = dtFinal.Select("ItemSlno='" & e.CommandArgument.ToString & "'").FirstOrDefault
 
-                        Dim objpat As New NurseStationDto()
-                        Dim objBpat As New NurseStationBLL
-                        objpat = objBpat.GetNurseParam(Session("OutletCode"))
-                        If objpat.BlockBillAfterverify = True Then
+                        Dim objNurseParam As New NurseStationDto()
+                        Dim objNurseStationBLL As New NurseStationBLL
+                        objNurseParam = objNurseStationBLL.GetNurseParam(Session("OutletCode"))
+                        If objNurseParam.BlockBillAfterverify = True Then
                             If drow("ItemValidated") = "Y" Then
-                                Dim admitDt As Date
-                                iDt = objIP.Get_IPAdmissDetails(Request("IPNo").ToString)
-                                If IsDBNull(iDt.Rows(0)("IPD_VERIFIEDUPTO")) = False Then
-                                    admitDt = CDate(iDt.Rows(0)("IPD_VERIFIEDUPTO"))
-                                    ShowMessage("Cannot delete the entry. Bill verification done upto " + admitDt.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture) + "", True)
+                                Dim verifiedUpTo As Date
+                                dtAdmission = objIP.Get_IPAdmissDetails(Request("IPNo").ToString)
+                                If IsDBNull(dtAdmission.Rows(0)("IPD_VERIFIEDUPTO")) = False Then
+                                    verifiedUpTo = CDate(dtAdmission.Rows(0)("IPD_VERIFIEDUPTO"))
+                                    ShowMessage("Cannot delete the entry. Bill verification done upto " + verifiedUpTo.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture) + "", True)
                                 End If
                                 Exit Sub
                             Else
@@ -691,7 +686,7 @@ Partial Class NS_ServiceEntry
                         .DataSource = dtFinal
 
                         .DataBind()
-                        Dim deletpoint As Double = 0
+                        Dim totalAfterDelete As Double = 0
                         With RptrMultiServiceTable
                             drow = dtFinal.Select("ItemSlno='" & e.CommandArgument.ToString & "'").FirstOrDefault
                             drow("ServiceCancel") = "C"
@@ -707,10 +702,10 @@ Partial Class NS_ServiceEntry
                                 dbcopay += Convert.ToDouble(CType(.Items(intItem).FindControl("hdnCopayAmt"), HtmlInputHidden).Value)
                                 dbtot_tax_amount += Convert.ToDouble(CType(.Items(intItem).FindControl("taxPerAmount"), HtmlInputHidden).Value)
                             Next
-                            deletpoint = dblAmt - Session("val")
+                            totalAfterDelete = dblAmt - Session("val")
 
                             Dim footerControl1 As Control = RptrMultiServiceTable.Controls.Item(RptrMultiServiceTable.Controls.Count - 1).Controls(0)
-                            CType(footerControl1.FindControl("txtTotalAmount"), HtmlInputText).Value = Format(deletpoint, "0.00")
+                            CType(footerControl1.FindControl("txtTotalAmount"), HtmlInputText).Value = Format(totalAfterDelete, "0.00")
                             CType(footerControl1.FindControl("txtCopayTotalAmt"), HtmlInputText).Value = Format(dbcopay, "0.00")
                             CType(footerControl1.FindControl("txtTaxTotalAmount"), HtmlInputText).Value = Format(dbtot_tax_amount, "0.00")
 
