@@ -16,9 +16,9 @@ Partial Class NS_ServiceEntry
             Dim EquipmentTable As New DataTable
             Dim EquipDataRow As DataRow
             Dim SlNo As Integer = 0
-            Dim ItemSave As Integer = 0
+            Dim LastItemSlno As Integer = 0
             Dim GF As New GenFunction()
-            Dim ItemChangedDate As String
+            Dim ItemHrly As String
             Dim dtBlockAfterVerify As New DataTable
             Dim objIPConsultBLL As New IPConsultBLL
             Dim DateAfterVerify As DateTime
@@ -132,48 +132,44 @@ Partial Class NS_ServiceEntry
 
                     End If
 
-                    ctlparent = Nothing
 
 
 
-                    Dim rptsource As Repeater
-                    rptsource = RptrEquiptmentTable
                     EquipmentTable.Clear()
-                    For GridRowCount As Integer = 0 To RptrEquiptmentTable.Items.Count - 1
+                    For RowIndex As Integer = 0 To RptrEquiptmentTable.Items.Count - 1
                         EquipDataRow = EquipmentTable.NewRow
 
                         SlNo = SlNo + 1
                         EquipDataRow("Slno") = SlNo
 
-                        EquipDataRow("ServiceId") = (CType(rptsource.Items(GridRowCount).FindControl("hdnServiceId"), HtmlInputHidden).Value)
-                        EquipDataRow("ServiceSlno") = (CType(rptsource.Items(GridRowCount).FindControl("hdnServiceSlno"), HtmlInputHidden).Value)
-                        EquipDataRow("Procedure") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemProcedureName"), HtmlInputHidden).Value)
-                        EquipDataRow("ProcedureCode") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemProcedureCode"), HtmlInputHidden).Value)
-                        EquipDataRow("FromDate") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemFromDate"), HtmlInputHidden).Value)
-                        EquipDataRow("ToDate") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemToDate"), HtmlInputHidden).Value)
-                        EquipDataRow("Qty") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemQty"), HtmlInputHidden).Value)
-                        EquipDataRow("preQty") = (CType(rptsource.Items(GridRowCount).FindControl("hdnPrevQty"), HtmlInputHidden).Value)
-                        EquipDataRow("Doctor") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemDoctorName"), HtmlInputHidden).Value)
-                        EquipDataRow("DoctorCode") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemDoctorCode"), HtmlInputHidden).Value)
-                        EquipDataRow("Equipment") = (CType(rptsource.Items(GridRowCount).FindControl("hdnequipment"), HtmlInputHidden).Value)
-                        EquipDataRow("Equipcode") = (CType(rptsource.Items(GridRowCount).FindControl("hdnequipslno"), HtmlInputHidden).Value)
-                        EquipDataRow("Hrly") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemHrly"), HtmlInputHidden).Value)
-                        EquipDataRow("MinHr") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemMinHr"), HtmlInputHidden).Value)
-                        EquipDataRow("ItemSlno") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemSlID"), HtmlInputHidden).Value)
-                        EquipDataRow("HrlyRate") = (CType(rptsource.Items(GridRowCount).FindControl("hidItemRate"), HtmlInputHidden).Value)
-                        EquipDataRow("HrlyRateDisc") = (CType(rptsource.Items(GridRowCount).FindControl("hidDiscount"), HtmlInputHidden).Value)
-                        EquipDataRow("Insured") = (CType(rptsource.Items(GridRowCount).FindControl("hidInsured"), HtmlInputHidden).Value)
-                        EquipDataRow("pk") = (CType(rptsource.Items(GridRowCount).FindControl("hidProPk"), HtmlInputHidden).Value)
-                        EquipDataRow("pkRate") = (CType(rptsource.Items(GridRowCount).FindControl("hidProPkRate"), HtmlInputHidden).Value)
-                        EquipDataRow("PatInsured") = (CType(rptsource.Items(GridRowCount).FindControl("hidPatInsured"), HtmlInputHidden).Value)
-                        EquipDataRow("Cancel") = (CType(rptsource.Items(GridRowCount).FindControl("hdnServCancel"), HtmlInputHidden).Value)
+                        EquipDataRow("ServiceId") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServiceId"), HtmlInputHidden).Value)
+                        EquipDataRow("ServiceSlno") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServiceSlno"), HtmlInputHidden).Value)
+                        EquipDataRow("Procedure") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemProcedureName"), HtmlInputHidden).Value)
+                        EquipDataRow("ProcedureCode") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemProcedureCode"), HtmlInputHidden).Value)
+                        EquipDataRow("FromDate") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemFromDate"), HtmlInputHidden).Value)
+                        EquipDataRow("ToDate") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemToDate"), HtmlInputHidden).Value)
+                        EquipDataRow("Qty") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemQty"), HtmlInputHidden).Value)
+                        EquipDataRow("preQty") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnPrevQty"), HtmlInputHidden).Value)
+                        EquipDataRow("Doctor") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemDoctorName"), HtmlInputHidden).Value)
+                        EquipDataRow("DoctorCode") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemDoctorCode"), HtmlInputHidden).Value)
+                        EquipDataRow("Equipment") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnequipment"), HtmlInputHidden).Value)
+                        EquipDataRow("Equipcode") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnequipslno"), HtmlInputHidden).Value)
+                        EquipDataRow("Hrly") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemHrly"), HtmlInputHidden).Value)
+                        EquipDataRow("MinHr") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemMinHr"), HtmlInputHidden).Value)
+                        EquipDataRow("ItemSlno") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemSlID"), HtmlInputHidden).Value)
+                        EquipDataRow("HrlyRate") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemRate"), HtmlInputHidden).Value)
+                        EquipDataRow("HrlyRateDisc") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidDiscount"), HtmlInputHidden).Value)
+                        EquipDataRow("Insured") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidInsured"), HtmlInputHidden).Value)
+                        EquipDataRow("pk") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidProPk"), HtmlInputHidden).Value)
+                        EquipDataRow("pkRate") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidProPkRate"), HtmlInputHidden).Value)
+                        EquipDataRow("PatInsured") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidPatInsured"), HtmlInputHidden).Value)
+                        EquipDataRow("Cancel") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServCancel"), HtmlInputHidden).Value)
 
-                        EquipDataRow("ItemVerified") = (CType(rptsource.Items(GridRowCount).FindControl("hdnItemVerified"), HtmlInputHidden).Value)
-                        ItemSave = CInt(EquipDataRow("ItemSlno"))
+                        EquipDataRow("ItemVerified") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnItemVerified"), HtmlInputHidden).Value)
+                        LastItemSlno = CInt(EquipDataRow("ItemSlno"))
                         EquipmentTable.Rows.Add(EquipDataRow)
 
                     Next
-                    rptsource = Nothing
 
 
 
@@ -190,7 +186,7 @@ Partial Class NS_ServiceEntry
                             EquipDataRow = EquipmentTable.NewRow
                             SlNo = SlNo + 1
                             EquipDataRow("SlNo") = SlNo
-                            EquipDataRow("ItemSlno") = ItemSave + 1
+                            EquipDataRow("ItemSlno") = LastItemSlno + 1
                         End If
                     End If
                     EquipDataRow("ServiceId") = (CType(ctl.FindControl("hidfootSericeId"), HtmlInputHidden).Value)
@@ -208,17 +204,17 @@ Partial Class NS_ServiceEntry
                     EquipDataRow("preQty") = (CType(ctl.FindControl("hdnFooterPrevQty"), HtmlInputHidden).Value)
 
                     If EquipDataRow("Qty") = "" Then
-                        Dim TestQty As Integer
+                        Dim CalculatedQty As Integer
                         Dim dtQtyFromDate, dtQtyToDate As DateTime
                         Call GF.ConvertToDate(EquipDataRow("FromDate"), dtQtyFromDate, "dd/MM/yyyy H:mm")
                         Call GF.ConvertToDate(EquipDataRow("ToDate"), dtQtyToDate, "dd/MM/yyyy H:mm")
                         Dim tsDiff As TimeSpan = dtQtyToDate - dtQtyFromDate
                         If EquipDataRow("Hrly") = "Y" Then
-                            TestQty = CInt(tsDiff.TotalHours)
+                            CalculatedQty = CInt(tsDiff.TotalHours)
                         Else
-                            TestQty = CInt(tsDiff.TotalDays + 1)
+                            CalculatedQty = CInt(tsDiff.TotalDays + 1)
                         End If
-                        EquipDataRow("Qty") = TestQty
+                        EquipDataRow("Qty") = CalculatedQty
                     End If
                     EquipDataRow("MinHr") = (CType(ctl.FindControl("hidfootMinHr"), HtmlInputHidden).Value)
                     EquipDataRow("HrlyRate") = (CType(ctl.FindControl("hidfootRate"), HtmlInputHidden).Value)
@@ -233,7 +229,6 @@ Partial Class NS_ServiceEntry
                         EquipmentTable.Rows.Add(EquipDataRow)
                     End If
 
-                    ctl = Nothing
                     EquipmentTable.AcceptChanges()
                     RptrEquiptmentTable.DataSource = EquipmentTable
                     RptrEquiptmentTable.DataBind()
@@ -241,20 +236,16 @@ Partial Class NS_ServiceEntry
                     Call GF.RunScript(Me, "setEquipProDateTimePicker($('#RptrEquiptmentTable_hidfootHrly').val());", False)
 
                 Case "EditRow"
-                    Dim rptsourceEquip As Repeater
-                    rptsourceEquip = RptrEquiptmentTable
-
-
                     EquipmentTable.Clear()
-                    For GridRowCount As Integer = 0 To RptrEquiptmentTable.Items.Count - 1
-                        If e.CommandArgument = CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemSlID"), HtmlInputHidden).Value Then
+                    For RowIndex As Integer = 0 To RptrEquiptmentTable.Items.Count - 1
+                        If e.CommandArgument = CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemSlID"), HtmlInputHidden).Value Then
 
                             'Edit
                             Dim objNurseStationDto As New NurseStationDto
                             Dim objNurseStationBLL As New NurseStationBLL
                             objNurseStationDto = objNurseStationBLL.GetNurseParam(Session("OutletCode"))
                             If objNurseStationDto.BlockBillAfterverify = True Then
-                                If CType(RptrEquiptmentTable.Items.Item(GridRowCount).FindControl("hdnItemVerified"), HtmlControls.HtmlInputHidden).Value = "Y" Then
+                                If CType(RptrEquiptmentTable.Items.Item(RowIndex).FindControl("hdnItemVerified"), HtmlControls.HtmlInputHidden).Value = "Y" Then
                                     dtBlockAfterVerify = objIPConsultBLL.Get_IPAdmissDetails(Request("IPNo").ToString)
                                     If Not IsDBNull(dtBlockAfterVerify.Rows(0)("IPD_VERIFIEDUPTO")) Then
                                         DateAfterVerify = CDate(dtBlockAfterVerify.Rows(0)("IPD_VERIFIEDUPTO"))
@@ -270,81 +261,76 @@ Partial Class NS_ServiceEntry
                             ctl = Me.RptrEquiptmentTable.Controls(RptrEquiptmentTable.Controls.Count - 1).Controls(0)
 
 
-                            CType(ctl.FindControl("hidFootItemSlno"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemSlID"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hidfootSericeId"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hdnServiceId"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hidfootSericeSlno"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hdnServiceSlno"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("TxtProcedurelistEquip"), HtmlInputText).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemProcedureName"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hdnFooterProcCode"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemProcedureCode"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("TxtFromDate"), HtmlInputText).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemFromDate"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("TxtToDate"), HtmlInputText).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemToDate"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("TxtQty"), HtmlInputText).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemQty"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hdnFooterPrevQty"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hdnPrevQty"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("txtDocName1"), HtmlInputText).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemDoctorName"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hdnDocCodeOnEquip"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemDoctorCode"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("txtequipmentname"), HtmlInputText).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hdnequipment"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hdnselequipcode"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hdnequipslno"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hidfootHrly"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemHrly"), HtmlInputHidden).Value)
-                            ItemChangedDate = CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemHrly"), HtmlInputHidden).Value
-                            CType(ctl.FindControl("hidfootMinHr"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemMinHr"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hidfootRate"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidItemRate"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hidfootDiscount"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidDiscount"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hidfootInsured"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidInsured"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hdnPK"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidProPk"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hdnPKRate"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidProPkRate"), HtmlInputHidden).Value)
-                            CType(ctl.FindControl("hidfootPatInsured"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hidPatInsured"), HtmlInputHidden).Value)
-                            If CType(rptsourceEquip.Items(GridRowCount).FindControl("hidPatInsured"), HtmlInputHidden).Value = "Y" Then
+                            CType(ctl.FindControl("hidFootItemSlno"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemSlID"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hidfootSericeId"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServiceId"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hidfootSericeSlno"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServiceSlno"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("TxtProcedurelistEquip"), HtmlInputText).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemProcedureName"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hdnFooterProcCode"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemProcedureCode"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("TxtFromDate"), HtmlInputText).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemFromDate"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("TxtToDate"), HtmlInputText).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemToDate"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("TxtQty"), HtmlInputText).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemQty"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hdnFooterPrevQty"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnPrevQty"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("txtDocName1"), HtmlInputText).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemDoctorName"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hdnDocCodeOnEquip"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemDoctorCode"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("txtequipmentname"), HtmlInputText).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnequipment"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hdnselequipcode"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnequipslno"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hidfootHrly"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemHrly"), HtmlInputHidden).Value)
+                            ItemHrly = CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemHrly"), HtmlInputHidden).Value
+                            CType(ctl.FindControl("hidfootMinHr"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemMinHr"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hidfootRate"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemRate"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hidfootDiscount"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidDiscount"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hidfootInsured"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidInsured"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hdnPK"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidProPk"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hdnPKRate"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidProPkRate"), HtmlInputHidden).Value)
+                            CType(ctl.FindControl("hidfootPatInsured"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidPatInsured"), HtmlInputHidden).Value)
+                            If CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidPatInsured"), HtmlInputHidden).Value = "Y" Then
                                 CType(ctl.FindControl("chkbox_InPatInsured"), HtmlInputCheckBox).Checked = True
                             End If
-                            If CType(rptsourceEquip.Items(GridRowCount).FindControl("hidProPk"), HtmlInputHidden).Value <> "" Then
+                            If CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidProPk"), HtmlInputHidden).Value <> "" Then
                                 CType(ctl.FindControl("chkbox_optpk"), HtmlInputCheckBox).Checked = True
                             End If
-                            If CType(rptsourceEquip.Items(GridRowCount).FindControl("hidPatInsured"), HtmlInputHidden).Value <> "Y" Then
+                            If CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidPatInsured"), HtmlInputHidden).Value <> "Y" Then
                                 CType(ctl.FindControl("chkbox_InPatInsured"), HtmlInputCheckBox).Disabled = True
                             End If
-                            CType(ctl.FindControl("hidfootCancel"), HtmlInputHidden).Value = (CType(rptsourceEquip.Items(GridRowCount).FindControl("hdnServCancel"), HtmlInputHidden).Value)
-                            ctl = Nothing
-                            BindFromHr = ItemChangedDate
+                            CType(ctl.FindControl("hidfootCancel"), HtmlInputHidden).Value = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServCancel"), HtmlInputHidden).Value)
+                            BindFromHr = ItemHrly
                         End If
                     Next
-                    rptsourceEquip = Nothing
                     Call GF.RunScript(Me, "setEquipProDateTimePicker('" & HttpUtility.JavaScriptStringEncode(BindFromHr) & "');", False)
 
                 Case "DeleteRow"
                     'Delete
-                    Dim rptsourceDelEquip As Repeater
-                    rptsourceDelEquip = RptrEquiptmentTable
                     EquipmentTable.Clear()
-                    For GridRowCount As Integer = 0 To RptrEquiptmentTable.Items.Count - 1
+                    For RowIndex As Integer = 0 To RptrEquiptmentTable.Items.Count - 1
                         EquipDataRow = EquipmentTable.NewRow
                         SlNo = SlNo + 1
                         EquipDataRow("Slno") = SlNo
-                        EquipDataRow("ServiceId") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hdnServiceId"), HtmlInputHidden).Value)
-                        EquipDataRow("ServiceSlno") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hdnServiceSlno"), HtmlInputHidden).Value)
-                        EquipDataRow("Procedure") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemProcedureName"), HtmlInputHidden).Value)
-                        EquipDataRow("ProcedureCode") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemProcedureCode"), HtmlInputHidden).Value)
-                        EquipDataRow("FromDate") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemFromDate"), HtmlInputHidden).Value)
-                        EquipDataRow("ToDate") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemToDate"), HtmlInputHidden).Value)
-                        EquipDataRow("Qty") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemQty"), HtmlInputHidden).Value)
-                        EquipDataRow("preQty") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hdnPrevQty"), HtmlInputHidden).Value)
-                        EquipDataRow("Doctor") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemDoctorName"), HtmlInputHidden).Value)
-                        EquipDataRow("DoctorCode") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemDoctorCode"), HtmlInputHidden).Value)
-                        EquipDataRow("Equipment") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hdnequipment"), HtmlInputHidden).Value)
-                        EquipDataRow("Equipcode") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hdnequipslno"), HtmlInputHidden).Value)
-                        EquipDataRow("Hrly") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemHrly"), HtmlInputHidden).Value)
-                        EquipDataRow("MinHr") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemMinHr"), HtmlInputHidden).Value)
-                        EquipDataRow("ItemSlno") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemSlID"), HtmlInputHidden).Value)
-                        EquipDataRow("HrlyRate") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidItemRate"), HtmlInputHidden).Value)
-                        EquipDataRow("HrlyRateDisc") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidDiscount"), HtmlInputHidden).Value)
-                        EquipDataRow("Insured") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidInsured"), HtmlInputHidden).Value)
-                        EquipDataRow("pk") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidProPk"), HtmlInputHidden).Value)
-                        EquipDataRow("pkRate") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidProPkRate"), HtmlInputHidden).Value)
-                        EquipDataRow("PatInsured") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hidPatInsured"), HtmlInputHidden).Value)
-                        EquipDataRow("Cancel") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hdnServCancel"), HtmlInputHidden).Value)
-                        EquipDataRow("ItemVerified") = (CType(rptsourceDelEquip.Items(GridRowCount).FindControl("hdnItemVerified"), HtmlInputHidden).Value)
-                        ItemSave = CInt(EquipDataRow("ItemSlno"))
+                        EquipDataRow("ServiceId") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServiceId"), HtmlInputHidden).Value)
+                        EquipDataRow("ServiceSlno") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServiceSlno"), HtmlInputHidden).Value)
+                        EquipDataRow("Procedure") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemProcedureName"), HtmlInputHidden).Value)
+                        EquipDataRow("ProcedureCode") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemProcedureCode"), HtmlInputHidden).Value)
+                        EquipDataRow("FromDate") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemFromDate"), HtmlInputHidden).Value)
+                        EquipDataRow("ToDate") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemToDate"), HtmlInputHidden).Value)
+                        EquipDataRow("Qty") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemQty"), HtmlInputHidden).Value)
+                        EquipDataRow("preQty") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnPrevQty"), HtmlInputHidden).Value)
+                        EquipDataRow("Doctor") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemDoctorName"), HtmlInputHidden).Value)
+                        EquipDataRow("DoctorCode") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemDoctorCode"), HtmlInputHidden).Value)
+                        EquipDataRow("Equipment") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnequipment"), HtmlInputHidden).Value)
+                        EquipDataRow("Equipcode") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnequipslno"), HtmlInputHidden).Value)
+                        EquipDataRow("Hrly") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemHrly"), HtmlInputHidden).Value)
+                        EquipDataRow("MinHr") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemMinHr"), HtmlInputHidden).Value)
+                        EquipDataRow("ItemSlno") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemSlID"), HtmlInputHidden).Value)
+                        EquipDataRow("HrlyRate") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidItemRate"), HtmlInputHidden).Value)
+                        EquipDataRow("HrlyRateDisc") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidDiscount"), HtmlInputHidden).Value)
+                        EquipDataRow("Insured") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidInsured"), HtmlInputHidden).Value)
+                        EquipDataRow("pk") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidProPk"), HtmlInputHidden).Value)
+                        EquipDataRow("pkRate") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidProPkRate"), HtmlInputHidden).Value)
+                        EquipDataRow("PatInsured") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hidPatInsured"), HtmlInputHidden).Value)
+                        EquipDataRow("Cancel") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnServCancel"), HtmlInputHidden).Value)
+                        EquipDataRow("ItemVerified") = (CType(RptrEquiptmentTable.Items(RowIndex).FindControl("hdnItemVerified"), HtmlInputHidden).Value)
+                        LastItemSlno = CInt(EquipDataRow("ItemSlno"))
                         EquipmentTable.Rows.Add(EquipDataRow)
                     Next
-                    rptsourceDelEquip = Nothing
                     EquipDataRow = EquipmentTable.Select("ItemSlno='" & e.CommandArgument.ToString() & "'").FirstOrDefault()
 
                     Dim objNurseStationDto As New NurseStationDto
@@ -393,7 +379,6 @@ Partial Class NS_ServiceEntry
                     CType(ctl.FindControl("hdnPKRate"), HtmlInputHidden).Value = ""
                     CType(ctl.FindControl("hdnFooterPrevQty"), HtmlInputHidden).Value = ""
                     CType(ctl.FindControl("hidfootCancel"), HtmlInputHidden).Value = "I"
-                    ctl = Nothing
                 Case Else
             End Select
             Call GF.RunScript(Me, "SetDatePicker();", False)
