@@ -8,17 +8,13 @@ Imports System.Web.UI.WebControls
 
 Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.Web.SessionState.IRequiresSessionState
 
-#Region "Declaration of Macros"
-
-#End Region
-
 #Region "Repeater Events"
 
     Protected Sub RptrMultiServiceListing_ItemCommand(ByVal source As Object, ByVal e As RepeaterCommandEventArgs) Handles RptrMultiServiceListing.ItemCommand
         Try
             Dim gFun As New GenFunction()
             Dim ipd As New IPConsultBLL
-            Dim AdmDate As Date
+            Dim VerifiedDate As Date
             Dim ServDate As Date
             Dim AdmissionDetails As New DataTable
             If Request("Mod") = "IP" Then
@@ -31,21 +27,20 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                     Dim serv As ServiceEntryDto
                     serv = New ServiceEntryDto
                     serv.ServiceSlno = e.CommandArgument
-                    Dim TemplateColumn As RepeaterItemCollection = RptrMultiServiceListing.Items
                     For i As Integer = 0 To RptrMultiServiceListing.Items.Count - 1
                         If Request("Mod") = "IP" Then
-                            CType(TemplateColumn.Item(i).FindControl("hdnPtPresentOutlet"), HtmlControls.HtmlInputHidden).Value = "Y"
+                            CType(RptrMultiServiceListing.Items(i).FindControl("hdnPtPresentOutlet"), HtmlControls.HtmlInputHidden).Value = "Y"
                         End If
 
-                        If CType(TemplateColumn.Item(i).FindControl("hdnPtPresentOutlet"), HtmlControls.HtmlInputHidden).Value.Trim = "N" Then
-                            If e.CommandArgument = CType(TemplateColumn.Item(i).FindControl("hdnServcSlno"), HtmlControls.HtmlInputHidden).Value Then
+                        If CType(RptrMultiServiceListing.Items(i).FindControl("hdnPtPresentOutlet"), HtmlControls.HtmlInputHidden).Value.Trim = "N" Then
+                            If e.CommandArgument = CType(RptrMultiServiceListing.Items(i).FindControl("hdnServcSlno"), HtmlControls.HtmlInputHidden).Value Then
 
                                 If NonPresentOutletEntryEditable() = True Then
                                     gFun.RunScript(Me, "EnableDisableNonPresentOutlet('N')", False)
 
                                     If CType(hdnSetEditable.Value, Boolean) Then
                                         hdnSetEditable.Value = False
-                                        hdnOuCode.Value = CType(TemplateColumn.Item(i).FindControl("hdnOuCode"), HtmlControls.HtmlInputHidden).Value
+                                        hdnOuCode.Value = CType(RptrMultiServiceListing.Items(i).FindControl("hdnOuCode"), HtmlControls.HtmlInputHidden).Value
                                         Exit For
                                     Else
                                         Session("EveSource") = source
@@ -228,9 +223,9 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                                 If Not AdmissionDetails Is Nothing AndAlso AdmissionDetails.Rows.Count > 0 And IsDBNull(gridRead.Item("ServDate")) = False Then
                                     If Not IsDBNull(AdmissionDetails.Rows(0)("IPD_VERIFIEDUPTO")) Then
                                         ServDate = gridRead.Item("ServDate")
-                                        AdmDate = CType(AdmissionDetails.Rows(0)("IPD_VERIFIEDUPTO"), Date)
+                                        VerifiedDate = CType(AdmissionDetails.Rows(0)("IPD_VERIFIEDUPTO"), Date)
 
-                                        If ServDate <= AdmDate = True Then
+                                        If ServDate <= VerifiedDate Then
                                             newrow("ItemValidated") = "Y"
                                         Else
                                             newrow("ItemValidated") = "N"
@@ -291,7 +286,7 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
             Dim msg As String = ""
             If validatePage() = True Then
                 If hdnActionState.Value <> "ContinueSave" Then
-                    Dim pager As New ServiceEntryBLL
+                    Dim serviceBLL As New ServiceEntryBLL
                     Dim Tbl As New DataTable
                     Dim Mssg As String = ""
                     Dim Qty As Double = Nothing
@@ -308,7 +303,7 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                             If Not IsNothing(CType(gridTable(i).FindControl("hdnServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value) Then
                                 If CType(gridTable(i).FindControl("hdnServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value.Trim().Length > 0 Then
                                     SlNo = CType(gridTable(i).FindControl("hdnServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                                    PriorAmount = PriorAmount + CType(pager.GetPreviousValue("PATSER", SlNo), Double)
+                                    PriorAmount = PriorAmount + serviceBLL.GetPreviousValue("PATSER", SlNo)
                                 End If
                             End If
                             cancel_status = CType(gridTable(i).FindControl("hdnServCancel"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
@@ -331,7 +326,7 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                             If Not IsNothing(CType(multigridTable(i).FindControl("HidServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value) Then
                                 If CType(multigridTable(i).FindControl("HidServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value.Trim().Length > 0 Then
                                     SlNo = CType(multigridTable(i).FindControl("HidServiceSlno"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
-                                    PriorAmount = PriorAmount + CType(pager.GetPreviousValue("PATSER", SlNo), Double)
+                                    PriorAmount = PriorAmount + serviceBLL.GetPreviousValue("PATSER", SlNo)
                                 End If
                             End If
                             cancel_status = CType(multigridTable(i).FindControl("hidServiceCancel"), System.Web.UI.HtmlControls.HtmlInputHidden).Value
@@ -346,7 +341,7 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                             End If
                         Next
                     End If
-                    Mssg = pager.CreditLimit("I", Request.QueryString("IpNo"), hdn_inscode.Value, Session("HoCode").ToString().Trim(), TotalAmt, PriorAmount)
+                    Mssg = serviceBLL.CreditLimit("I", Request.QueryString("IpNo"), hdn_inscode.Value, Session("HoCode").ToString().Trim(), TotalAmt, PriorAmount)
                     If Not IsNothing(Mssg) AndAlso Mssg.Length > 0 Then
                         Dim splitval() As String
                         splitval = Mssg.Split(",")
@@ -382,12 +377,12 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                 If hdn_inscode.Value = "" Then
                     If HidCrLmtPntNo.Value = "" Then
                     Else
-                        Dim pager As New NSPatientSearchBLL
+                        Dim patientSearchBLL As New NSPatientSearchBLL
                         Dim CrLmtInfo As String = ""
                         CreditLimtMsg.InnerHtml = ""
                         CreditLimtMsg.Visible = False
                         gFun.RunScript(Me, "$('#CreditLimtMsg').html('');", False)
-                        CrLmtInfo = pager.GetAvailableDIscountBalance(HidCrLmtPntNo.Value)
+                        CrLmtInfo = patientSearchBLL.GetAvailableDIscountBalance(HidCrLmtPntNo.Value)
                         If CrLmtInfo <> Nothing AndAlso CrLmtInfo <> "0" Then
                             CreditLimtMsg.Visible = True
                             CreditLimtMsg.InnerHtml = ""
