@@ -10,7 +10,6 @@ Imports System.IO
 Imports System.Data.SqlClient
 Imports System.Math
 Imports System.Web.Services
-Imports System.Text
 
 Partial Class NS_ServiceEntry
     Inherits System.Web.UI.Page
@@ -18,8 +17,7 @@ Partial Class NS_ServiceEntry
     Protected Sub btnPermitEditable_ServerClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnPermitEditable.ServerClick
         Dim genFun As New GenFunction
         Try
-            Dim EveSource As New Object
-            EveSource = Session("EveSource")
+            Dim EveSource As Object = Session("EveSource")
             Dim EveArg As RepeaterCommandEventArgs
             EveArg = Session("EveArg")
             If hdnEntryEditType.Value = "E" Then
@@ -36,9 +34,7 @@ Partial Class NS_ServiceEntry
     <WebMethod(EnableSession:=True)> _
     Public Shared Function GetSchemeRate(scCode As String, billType As String, rcCode As String, procCode As String) As String
         Try
-            Dim rtn As String = ""
             Dim obj As New ServiceEntryBLL
-            Dim tBill As New DataTable
             Dim rowBill As DataRow
             Dim ds As New DataSet
             Dim dt As New DataTable
@@ -62,9 +58,7 @@ Partial Class NS_ServiceEntry
     <WebMethod()> _
     Public Shared Function GetServiceRate(proCode As String, rcCode As String, mhCode As String) As String
         Try
-            Dim rtn As String = ""
             Dim obj As New ServiceEntryBLL
-            Dim tBill As New DataTable
             Dim rowBill As DataRow
             Dim ds As New DataSet
             Dim dt As New DataTable
@@ -143,11 +137,10 @@ Partial Class NS_ServiceEntry
         Dim rtn As String = ""
         Dim genFun As New GenFunction
         Dim obj As New ServiceEntryBLL
-        Dim pkapplicable As String = ""
-        Dim _arrlist As New Dictionary(Of String, String)
+        Dim packageInfo As New Dictionary(Of String, String)
         Dim _Pkapplicable As String = ""
         Dim _Pkcode As String = ""
-        Dim _Strresult As [String]()
+        Dim resultParts As [String]()
 
         Dim balqty As String = ""
         Dim rate As String = ""
@@ -155,11 +148,11 @@ Partial Class NS_ServiceEntry
 
             rtn = obj.GetPackageItemAvail("S", paramData("pkCode"), paramData("ipNo"), paramData("pdcode"), paramData("Qty"), paramData("OldQty"))
             If rtn <> "" Then
-                _Strresult = rtn.Split("-")
-                If _Strresult.Length > 0 Then
-                    If _Strresult.Length >= 1 Then
-                        _Pkapplicable = _Strresult(0)
-                        If _Strresult(0) = "0" Then
+                resultParts = rtn.Split("-")
+                If resultParts.Length > 0 Then
+                    If resultParts.Length >= 1 Then
+                        _Pkapplicable = resultParts(0)
+                        If resultParts(0) = "0" Then
                             _Pkapplicable = "N"
                             _Pkcode = ""
                         End If
@@ -167,13 +160,13 @@ Partial Class NS_ServiceEntry
                         _Pkapplicable = "N"
                         _Pkcode = ""
                     End If
-                    If _Strresult.Length >= 2 Then
-                        pkapplicable = _Strresult(1)
+                    If resultParts.Length >= 2 Then
+                        balqty = resultParts(1)
                     Else
-                        pkapplicable = ""
+                        balqty = ""
                     End If
-                    If _Strresult.Length >= 3 Then
-                        rate = _Strresult(2)
+                    If resultParts.Length >= 3 Then
+                        rate = resultParts(2)
                     Else
                         rate = ""
                     End If
@@ -183,25 +176,25 @@ Partial Class NS_ServiceEntry
                 Else
                     _Pkcode = ""
                     _Pkapplicable = "N"
-                    pkapplicable = ""
+                    balqty = ""
                     rate = ""
                 End If
             Else
                 _Pkcode = ""
                 _Pkapplicable = "N"
-                pkapplicable = ""
+                balqty = ""
                 rate = ""
             End If
-            _arrlist.Add("pkapplicable", _Pkapplicable.ToString())
-            _arrlist.Add("balanceQty", pkapplicable.ToString())
-            _arrlist.Add("rate", rate.ToString())
-            _arrlist.Add("pk", _Pkcode.ToString())
+            packageInfo.Add("pkapplicable", _Pkapplicable.ToString())
+            packageInfo.Add("balanceQty", balqty.ToString())
+            packageInfo.Add("rate", rate.ToString())
+            packageInfo.Add("pk", _Pkcode.ToString())
         Catch ex As Exception
             genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
 
 
-        Return _arrlist
+        Return packageInfo
     End Function
 
     Protected Sub MsgButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MsgButton.Click
@@ -240,9 +233,6 @@ Partial Class NS_ServiceEntry
     End Sub
 
     Private Sub EditDelRights(Optional ByVal sFrom As String = "")
-        Dim menu As New MenuBLL
-        Dim dtUserRights As New DataTable
-        Dim sbDyntable As New StringBuilder
         Dim objUserRights As New UserRightsDto
         Dim objUserDAL As New UserProfileDAL
 
