@@ -46,14 +46,14 @@ Partial Class NS_ServiceEntry
                 End If
             End If
 
-            Dim ServiceEntrySession As New GenFunction
+            Dim objGen As New GenFunction
 
             ' This runs for every repeater item, including header and footer, so the scripts are
             ' requested once per item.
-            ServiceEntrySession.RunScript(Me, "DisplayTableByPageState();", False)
+            objGen.RunScript(Me, "DisplayTableByPageState();", False)
 
             If Request("Mod") = "IP" Then
-                ServiceEntrySession.RunScript(Me, "$('#CloseButton').hide(); ", False)
+                objGen.RunScript(Me, "$('#CloseButton').hide(); ", False)
             End If
         Catch ex As Exception
             Dim objGenFunction As New GenFunction

@@ -42,7 +42,7 @@ Inherits System.Web.UI.Page
         Dim objHospdto As New Cylaza.Sysatro.CAS.Core.HospitalDto()
         Dim objHospitalBo As New HospitalBLL
         Dim objCriteria As New Criteria()
-        Dim dst As New DataTable()
+        Dim dtTaxSettings As New DataTable()
 
         objGen.CheckSession()
         Try
@@ -61,11 +61,11 @@ Inherits System.Web.UI.Page
             GetInsuranceScheme() ' to load insrurannceGrid condition not added always load
 
             'gst from
-            dst = objHospitalBo.GetTaxSettings(Session("HoCode").ToString().Trim())
-            If dst.Rows.Count > 0 Then
-                hidMhcGst.Value = IIf(IsDBNull(dst.Rows(0).Item("MHC_GST")), "", dst.Rows(0).Item("MHC_GST"))
-                hidTaxOnNet.Value = IIf(IsDBNull(dst.Rows(0).Item("MHC_TAXONNET")), "", dst.Rows(0).Item("MHC_TAXONNET"))
-                hidGstIn.Value = IIf(IsDBNull(dst.Rows(0).Item("MHC_GSTIN")), "", dst.Rows(0).Item("MHC_GSTIN"))
+            dtTaxSettings = objHospitalBo.GetTaxSettings(Session("HoCode").ToString().Trim())
+            If dtTaxSettings.Rows.Count > 0 Then
+                hidMhcGst.Value = IIf(IsDBNull(dtTaxSettings.Rows(0).Item("MHC_GST")), "", dtTaxSettings.Rows(0).Item("MHC_GST"))
+                hidTaxOnNet.Value = IIf(IsDBNull(dtTaxSettings.Rows(0).Item("MHC_TAXONNET")), "", dtTaxSettings.Rows(0).Item("MHC_TAXONNET"))
+                hidGstIn.Value = IIf(IsDBNull(dtTaxSettings.Rows(0).Item("MHC_GSTIN")), "", dtTaxSettings.Rows(0).Item("MHC_GSTIN"))
 
             End If
 
