@@ -117,7 +117,7 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
 
                         Dim gridRead As DataTableReader = Tbl.CreateDataReader
                         Dim slno As Integer = 1
-                        Dim TotAmount As Double = 0
+                        Dim lineGross As Double = 0
                         Dim totalAmount As Double = 0
                         Dim TotCopayAmount As Double = 0
                         Dim tot_tax As Double = 0
@@ -138,11 +138,11 @@ Partial Class NS_ServiceEntry : Inherits System.Web.UI.Page : Implements System.
                             newrow("Unit") = gridRead.Item("Unit")
                             newrow("Rate") = FormatNumber(gridRead.Item("Rate"), CType(decimalCount, Integer), TriState.UseDefault, TriState.UseDefault, TriState.False)
                             newrow("Discount") = gridRead.Item("DisPer")
-                            TotAmount = Convert.ToDouble(gridRead.Item("Unit")) * Convert.ToDouble(gridRead.Item("Rate"))
+                            lineGross = Convert.ToDouble(gridRead.Item("Unit")) * Convert.ToDouble(gridRead.Item("Rate"))
                             newrow("Concession") = FormatNumber(gridRead.Item("DisAmt"), CType(decimalCount, Integer), TriState.UseDefault, TriState.UseDefault, TriState.False)
                             newrow("PrevDiscAmount") = FormatNumber(gridRead.Item("DisAmt"), CType(decimalCount, Integer), TriState.UseDefault, TriState.UseDefault, TriState.False)
-                            newrow("Amount") = FormatNumber(TotAmount - Val(gridRead.Item("DisAmt")), CType(decimalCount, Integer), TriState.UseDefault, TriState.UseDefault, TriState.False)
-                            totalAmount = totalAmount + TotAmount - Convert.ToDouble(gridRead.Item("DisAmt"))
+                            newrow("Amount") = FormatNumber(lineGross - Val(gridRead.Item("DisAmt")), CType(decimalCount, Integer), TriState.UseDefault, TriState.UseDefault, TriState.False)
+                            totalAmount = totalAmount + lineGross - Convert.ToDouble(gridRead.Item("DisAmt"))
                             splitPer = Convert.ToDouble(gridRead.Item("TAXSPLITPER"))
                             overalTaxPer = Convert.ToDouble(gridRead.Item("SVN_TAXPER"))
                             If splitPer <> 0 AndAlso splitPer > 0 Then

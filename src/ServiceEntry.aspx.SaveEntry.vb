@@ -182,22 +182,22 @@ Partial Class NS_ServiceEntry
                 End If
             ElseIf Me.HidServiceType.Value = 1 Then 'Saving Multi-Service
                 With RptrMultiServiceTable
-                    Dim iPrevAmountTaxSplit As Double
-                    Dim iAmtexpTaxSpl As Double
-                    Dim iExpTaxSplitPercentage As Double, adjustedTax As Double, iPrevTaxAmt As Double
-                    Dim splitCH As Double, splitDB As Double, splitExpDB As Double, splitExpCR As Double, splitCR As Double
+                    Dim taxSplit1 As Double
+                    Dim taxSplit2 As Double
+                    Dim taxSplitPer As Double, adjustedTax As Double, patientTax As Double
+                    Dim patientTaxSplit1 As Double, patientTaxSplit2 As Double, customerTax As Double, customerTaxSplit1 As Double, customerTaxSplit2 As Double
                     For vI As Integer = 0 To RptrMultiServiceTable.Items.Count - 1
 
-                        iExpTaxSplitPercentage = 0
-                        iPrevTaxAmt = 0
-                        splitCH = 0
-                        splitDB = 0
-                        splitExpCR = 0
-                        splitCR = 0
-                        iPrevAmountTaxSplit = 0
-                        iAmtexpTaxSpl = 0
+                        taxSplitPer = 0
+                        patientTax = 0
+                        patientTaxSplit1 = 0
+                        patientTaxSplit2 = 0
+                        customerTaxSplit1 = 0
+                        customerTaxSplit2 = 0
+                        taxSplit1 = 0
+                        taxSplit2 = 0
                         adjustedTax = 0
-                        splitExpDB = 0
+                        customerTax = 0
                         Dim oServiceDBO As New ServiceEntryDto
 
                         oServiceDBO.ServiceSlno = CType(.Items(vI).FindControl("HidServiceSlno"), HtmlInputHidden).Value
@@ -292,35 +292,35 @@ Partial Class NS_ServiceEntry
                                 adjustedTax = Val(oServiceDBO.svc_tot_tax)
                             End If
 
-                            iExpTaxSplitPercentage = Convert.ToDouble(CType(.Items(vI).FindControl("hidTaxSplitPer"), HtmlInputHidden).Value)
+                            taxSplitPer = Convert.ToDouble(CType(.Items(vI).FindControl("hidTaxSplitPer"), HtmlInputHidden).Value)
 
-                            iPrevAmountTaxSplit = Math.Round((adjustedTax * iExpTaxSplitPercentage) / 100, CInt(decimalCount))
+                            taxSplit1 = Math.Round((adjustedTax * taxSplitPer) / 100, CInt(decimalCount))
 
-                            iAmtexpTaxSpl = adjustedTax - iPrevAmountTaxSplit
+                            taxSplit2 = adjustedTax - taxSplit1
 
-                            iPrevTaxAmt = Convert.ToDouble(oServiceDBO.tot_taxch)
-                            splitExpDB = Convert.ToDouble(oServiceDBO.tot_taxcr)
+                            patientTax = Convert.ToDouble(oServiceDBO.tot_taxch)
+                            customerTax = Convert.ToDouble(oServiceDBO.tot_taxcr)
 
-                            splitCH = (iPrevTaxAmt * iExpTaxSplitPercentage) / 100
+                            patientTaxSplit1 = (patientTax * taxSplitPer) / 100
 
-                            splitDB = iPrevTaxAmt - splitCH
+                            patientTaxSplit2 = patientTax - patientTaxSplit1
 
-                            splitExpCR = (splitExpDB * iExpTaxSplitPercentage) / 100
+                            customerTaxSplit1 = (customerTax * taxSplitPer) / 100
 
-                            splitCR = splitExpDB - splitExpCR
+                            customerTaxSplit2 = customerTax - customerTaxSplit1
 
-                            oServiceDBO.SVN_TAXSPLIT1 = FormatNumber(iPrevAmountTaxSplit, CInt(decimalCount), , , )
+                            oServiceDBO.SVN_TAXSPLIT1 = FormatNumber(taxSplit1, CInt(decimalCount), , , )
 
-                            oServiceDBO.SVN_TAXSPLIT2 = FormatNumber(iAmtexpTaxSpl, CInt(decimalCount), , , )
+                            oServiceDBO.SVN_TAXSPLIT2 = FormatNumber(taxSplit2, CInt(decimalCount), , , )
 
-                            oServiceDBO.SVN_TAXSPLITPER = iExpTaxSplitPercentage * oServiceDBO.svc_taxPer / 100
+                            oServiceDBO.SVN_TAXSPLITPER = taxSplitPer * oServiceDBO.svc_taxPer / 100
 
-                            oServiceDBO.SVN_TAXSPLIT1CH = CType(splitCH, String)
+                            oServiceDBO.SVN_TAXSPLIT1CH = CType(patientTaxSplit1, String)
 
-                            oServiceDBO.SVN_TAXSPLIT2CH = CType(splitDB, String)
+                            oServiceDBO.SVN_TAXSPLIT2CH = CType(patientTaxSplit2, String)
 
-                            oServiceDBO.SVN_TAXSPLIT1CR = CType(splitExpCR, String)
-                            oServiceDBO.SVN_TAXSPLIT2CR = CType(splitCR, String)
+                            oServiceDBO.SVN_TAXSPLIT1CR = CType(customerTaxSplit1, String)
+                            oServiceDBO.SVN_TAXSPLIT2CR = CType(customerTaxSplit2, String)
                         End If
 
                         oServiceDBO.taxon_net = Me.hidTaxOnNet.Value
