@@ -68,7 +68,6 @@ Partial Class NS_ServiceEntry
         Try
             Dim objdto As New ServiceEntryDto
             Dim genfn As New GenFunction
-            Dim cancelservice As Boolean = False
             objdto.ServiceSlno = e.CommandArgument
             Dim dtAdmissions As New DataTable
             If Request("Mod") = "IP" Then

@@ -90,7 +90,6 @@ Partial Class NS_ServiceEntry
             Dim olstServiceDBO As New List(Of ServiceEntryDto)
             Dim strResult As String = ""
             Dim serviceId As String
-            Dim totalEquipmentRate As Double = 0
             Dim sResValue As String
 
             'Saving Equipment
